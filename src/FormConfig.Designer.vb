@@ -1,0 +1,53 @@
+Partial Public Class FormConfig
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents tcConfig As System.Windows.Forms.TabControl
+    Friend WithEvents tpInternet As System.Windows.Forms.TabPage
+    Friend WithEvents tpTabSet As System.Windows.Forms.TabPage
+    Friend WithEvents btnOK As System.Windows.Forms.Button
+    Friend WithEvents btnCancel As System.Windows.Forms.Button
+    Friend WithEvents tpDefault As System.Windows.Forms.TabPage
+    Friend WithEvents lblGoal1 As System.Windows.Forms.Label
+    Friend WithEvents lblGoal2 As System.Windows.Forms.Label
+    Friend WithEvents nudGoalSet As System.Windows.Forms.NumericUpDown
+    Friend WithEvents gbWeb As System.Windows.Forms.GroupBox
+    Friend WithEvents tbLoginPasswd As System.Windows.Forms.TextBox
+    Friend WithEvents lblLoginPasswd As System.Windows.Forms.Label
+    Friend WithEvents tbLoginId As System.Windows.Forms.TextBox
+    Friend WithEvents lblLoginId As System.Windows.Forms.Label
+    Friend WithEvents tbPostUrl As System.Windows.Forms.TextBox
+    Friend WithEvents lblWebUrl As System.Windows.Forms.Label
+    Friend WithEvents btnPostTest As System.Windows.Forms.Button
+    Friend WithEvents gbMail As System.Windows.Forms.GroupBox
+    Friend WithEvents lblMailAddressFrom As System.Windows.Forms.Label
+    Friend WithEvents lblMailPasswd As System.Windows.Forms.Label
+    Friend WithEvents lblMailAccount As System.Windows.Forms.Label
+    Friend WithEvents lblSmtpPort As System.Windows.Forms.Label
+    Friend WithEvents lblSmtpServer As System.Windows.Forms.Label
+    Friend WithEvents tbMailAddressFrom As System.Windows.Forms.TextBox
+    Friend WithEvents tbMailPasswd As System.Windows.Forms.TextBox
+    Friend WithEvents tbMailAccount As System.Windows.Forms.TextBox
+    Friend WithEvents tbSmtpServer As System.Windows.Forms.TextBox
+    Friend WithEvents lblMailAddressTo As System.Windows.Forms.Label
+    Friend WithEvents tbMailAddressTo As System.Windows.Forms.TextBox
+    Friend WithEvents cbSmtpPort As System.Windows.Forms.ComboBox
+    Friend WithEvents gbHead As System.Windows.Forms.GroupBox
+    Friend WithEvents gbPdca As System.Windows.Forms.GroupBox
+    Friend WithEvents lblPdcaHeadFontName As System.Windows.Forms.Label
+    Friend WithEvents lblHHeadFontColor As System.Windows.Forms.Label
+    Friend WithEvents lblPdcaHeadFontStyle As System.Windows.Forms.Label
+    Friend WithEvents lblPdcaHeadFontColor As System.Windows.Forms.Label
+    Friend WithEvents lblPdcaHeadFontSize As System.Windows.Forms.Label
+    Friend WithEvents lblPdcaFontStyle As System.Windows.Forms.Label
+    Friend WithEvents lblPdcaFontSize As System.Windows.Forms.Label
+    Friend WithEvents lblPdcaFontName As System.Windows.Forms.Label
+    Friend WithEvents lblHeadFontColor As System.Windows.Forms.Label
+    Friend WithEvents lblPdcaFontColor As System.Windows.Forms.Label
+    Friend WithEvents gbThema As System.Windows.Forms.GroupBox
+    Friend WithEvents lblThemaFontColor As System.Windows.Forms.Label
+    Friend WithEvents lblTHeadFontSytle As System.Windows.Forms.Label
+    Friend WithEvents lblTHeadFontSize As System.Windows.Forms.Label
+    Friend WithEvents lblTHeadFontName As System.Windows.Forms.Label
+    Friend WithEvents lblTHeadFontColor As System.Windows.Forms.Label
+    Friend WithEvents lblThemaFontStyle As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,53 @@
+Partial Class FormMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents dgControl As System.Windows.Forms.DataGridView
+    Friend WithEvents cmControl As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents tsmiRemove As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents msMainMenu As System.Windows.Forms.MenuStrip
+    Friend WithEvents tsmiFile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents msmiNewTag As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents msmiAllRemove As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents msmiClose As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiSystem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents msmiConfig As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiHelp As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ilPdcaImage As System.Windows.Forms.ImageList
+    Friend WithEvents ssFooter As System.Windows.Forms.StatusStrip
+    Friend WithEvents tsslTagCount As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents tsmiBackMove As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiFrontMove As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiDisplay As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents msmiPrioritySort As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents msmiFinalDaysSort As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents msmiVersion As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents msmiHelp As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents niTask As System.Windows.Forms.NotifyIcon
+    Friend WithEvents cmMenu As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents cmmiNewTag As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmmiControl As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmmiClose As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents sfdExportData As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents msmiExport As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents msmiExit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tmrAlertMail As System.Windows.Forms.Timer
+    Friend WithEvents msmiPullback As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmmiPullback As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents msmiSimpleShow As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents msmiDetailShow As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmmiSimpleShow As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmmiDetailShow As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cdColor As System.Windows.Forms.ColorDialog
+    Friend WithEvents msmiFrontShow As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents msmiChangePasswd As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pnlToolStrip As System.Windows.Forms.Panel
+    Friend WithEvents btnNewTag As System.Windows.Forms.Button
+    Friend WithEvents btnConfig As System.Windows.Forms.Button
+    Friend WithEvents btnAllRemove As System.Windows.Forms.Button
+    Friend WithEvents ttMsgHint As System.Windows.Forms.ToolTip
+    Friend WithEvents gbBorder As System.Windows.Forms.GroupBox
+    Friend WithEvents tsmiRestore As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ofdLink As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents tmrMailReceive As System.Windows.Forms.Timer
+    Friend WithEvents msmiLinkPDCA As System.Windows.Forms.ToolStripMenuItem
+End Class
