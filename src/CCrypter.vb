@@ -22,7 +22,7 @@ Public Class CCrypter
         Dim bdata() As Byte = System.Text.UTF8Encoding.UTF8.GetBytes(str)
         Dim rbytes() As Byte
         Dim ms As New MemoryStream()
-        Dim cs As New CryptoStream(ms, desencrypt, CryptoStreamMode.Write)
+        Dim cs As New CryptoStream(ms, des.CreateEncryptor(), CryptoStreamMode.Write)
         cs.Write(bdata, 0, bdata.Length)
         cs.FlushFinalBlock()
         rbytes = ms.ToArray()
@@ -35,7 +35,7 @@ Public Class CCrypter
         '暗号のBase64文字列を複号
         Dim bdata() As Byte = Convert.FromBase64String(str)
         Dim ms As New MemoryStream(bdata)
-        Dim cs As New CryptoStream(ms, desdecrypt, CryptoStreamMode.Read)
+        Dim cs As New CryptoStream(ms, des.CreateDecryptor(), CryptoStreamMode.Read)
         Dim sr As New System.IO.StreamReader(cs, System.Text.UTF8Encoding.UTF8)
         DecryptString = sr.ReadToEnd()
         sr.Close()

@@ -690,8 +690,8 @@ Partial Public Class FormMain
             ' the shutdown flag is not set, closing only hides the form: e.Cancel keeps it alive
             ' and m_formVisible records the hidden state.
             If result Then
-                ' アプリケーションを終了する
-                Application.Exit()
+                ' アプリケーションを終了する（Application.Exitから呼ばれた時は終了処理中。Monoは再入を防がない）
+                If e.CloseReason <> CloseReason.ApplicationExitCall Then Application.Exit()
             Else
                 ' クローズをキャンセルする
                 e.Cancel = True

@@ -93,10 +93,6 @@ Partial Public Class FormMain
     '
     ' パスワードセキュリティシートを変更した時TRUE
 
-    ''' <summary>
-    ''' Column step for note placement: 20 * 8 - 2 = 158 pixels.
-    ''' </summary>
-    Public Const MOVE_WIDTH_VAL As Integer = 20 * 8 - 2
 
     ' *****************************************************************************************
     ' * WindowsFormデザイナコントロール

@@ -192,10 +192,14 @@ Partial Public Class FormMain
     Public Sub InitXmlFile()
         ' 各設定情報の初期化
         InitConfigInfo()
-        ' These two window values are set here and not in InitConfigInfo, so InitConfigInfo alone
+        ' These window values are set here and not in InitConfigInfo, so InitConfigInfo alone
         ' leaves the window state untouched.
         m_formVisible = True
         m_formState = FormWindowState.Normal
+        m_mainLeft = INIT_MAIN_LEFT
+        m_mainTop = INIT_MAIN_TOP
+        m_mainWidth = INIT_MAIN_WIDTH
+        m_mainHeight = INIT_MAIN_HEIGHT
         ' カスタム色の初期化
         Me.m_arColors = New Integer() {INIT_CUSTOM_COLOR1, _
                                        INIT_CUSTOM_COLOR2, _

@@ -15,7 +15,6 @@ Partial Public Class FormMain
 #End Region
 
 #Region "Constants"
-    Public Const CHAR_CR_LF As String = ControlChars.CrLf
 #End Region
 
 #Region "Public Field"
@@ -27,6 +26,8 @@ Partial Public Class FormMain
 #Region "Method Main Form"
 
     Private Sub FormMain_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        ' Mono raises Load again when the window handle is recreated (ShowInTaskbar below).
+        If m_xmlEnabled Then Exit Sub
 
         ' The SessionEnding handler is attached before any step that can fail or exit.
         AddHandler SystemEvents.SessionEnding, AddressOf SystemEvent_SessionEnding

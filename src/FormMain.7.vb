@@ -316,7 +316,9 @@ Partial Public Class FormMain
     End Sub
 
     Private Sub FormMain_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
-        If m_formVisible = True Then
+        ' Mono reports a form that is not shown yet as minimized, so nothing is recorded until the
+        ' data has been loaded.
+        If m_formVisible = True AndAlso m_xmlEnabled Then
             If WindowState = FormWindowState.Normal Then
                 ' 位置とサイズを保存
                 m_mainWidth = Width

@@ -17,25 +17,6 @@ Partial Public Class FormMain
         AppliExit       '保存に失敗したらプログラムを終了する
         NoDialog        'エラー表示を行わない
     End Enum
-    Enum EBackgroundLayout As Byte
-        Tile
-        Stretch
-    End Enum
-    Public Const WM_QUERYENDSESSION As Int32 = &H11
-    Public Const INIT_DEVELOPER_URL = "http://www.developer.example/"
-    Public Const INIT_PDCASTUDY_URL = "http://www.developer.example/pdca/"
-    Public Const INIT_DOWNLOAD_URL = "http://www.download.example/"
-    Public Const INIT_LATESTVER_URL = "http://service.download.example/version/version.php?name=pdcapost.exe"
-    Public Const CHAR_CR_LF = ControlChars.CrLf               '改行文字
-    ''' <summary>
-    ''' These sit above WM_USER (&amp;H400): &amp;H464 is WM_USER + &amp;H64, so they do not clash
-    ''' with system messages.
-    ''' </summary>
-    Public Const WM_USER_MAILRECEIVE_COMPLETE As Integer = &H464            'メール受信完了
-    Public Const WM_USER_MAILRECEIVE_FAILURE As Integer = &H465            '   〃      失敗
-    Public Const WM_USER_MAILSEND_COMPLETE As Integer = &H466              'メール送信完了
-    Public Const WM_USER_MAILSEND_FAILURE As Integer = &H467               'メール送信失敗
-
 #End Region
 
 #Region "イベント"

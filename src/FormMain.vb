@@ -388,9 +388,9 @@ Partial Public Class FormMain
         ''' Stretch 3 and Zoom 4. A value of this type has to be mapped to ImageLayout by name,
         ''' because a direct cast would pick the wrong layout.
         ''' </summary>
-        Fit = 0
+        Tile = 0
         Stretch = 1
-        Tile = 2
+        Fit = 2
         Center = 3
     End Enum
 #End Region
@@ -441,7 +441,9 @@ Partial Public Class FormMain
     ''' it wraps to 0 after about 49.7 days, and a difference taken across that point comes out
     ''' wrong.
     ''' </summary>
-    Public Declare Function timeGetTime Lib "winmm.dll" () As Long
+    Public Shared Function timeGetTime() As Long
+        Return Environment.TickCount And &HFFFFFFFFL
+    End Function
 #End Region
 
 #Region "変数::ローカル変数"
@@ -532,7 +534,7 @@ Partial Public Class FormMain
     ''' those threads has to come back through the message queue or Invoke.
     ''' </summary>
     Private mailReceiveThread As CMailReceiveThread
-    Private mailSendThread As CMailSendThread
+    Friend mailSendThread As CMailSendThread
     ''' <summary>
     ''' ArrayList is not synchronized. If more than one thread adds to or removes from it, every
     ''' access needs a lock on the same object.

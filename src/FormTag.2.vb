@@ -91,22 +91,18 @@ Partial Public Class FormTag
     End Sub
 
     Private Sub FormTag_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        ' Mono keeps the anchored base panel at its size from before the caption was added, so it is
+        ' fitted to the client area again here (on Windows it already fits).
+        pnlBase.Size = ClientSize - New Size(pnlBase.Left * 2, pnlBase.Top * 2)
         'フォームの幅、高さを設定する
         Me.Width = m_tagItems.TagWidth
         ' In simple view the minimum height is dropped to zero before the height is set, so the
         ' compact height is not raised to the detailed minimum; detailed view sets its height
         ' first and then its minimum.
         If m_tagItems.SimpleSizeFlag Then
-            miSimpleShow.Text = "詳細表示(&D)"
-            ttMsgHint.SetToolTip(lblResizeIcon, DETAIL_TOOL_TIP)
-            Me.MinimumSize = New Point(Me.MinimumSize.Width, 0)
-            Me.Height = GetSimpleHeight()
-            tpTag.BackgroundImage = Nothing
+            SetSimpleMode()
         Else
-            miSimpleShow.Text = "シンプル表示(&S)"
-            ttMsgHint.SetToolTip(lblResizeIcon, SIMPLE_TOOL_TIP)
-            Me.Height = m_tagItems.TagHeight
-            Me.MinimumSize = New Point(Me.MinimumSize.Width, GetMinimumHeight())
+            SetDetailMode()
         End If
         '各アイコンのヒントを設定する
         ttMsgHint.SetToolTip(lblRemoveIcon, REMOVE_TOOL_TIP)

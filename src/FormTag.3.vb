@@ -442,7 +442,7 @@ Partial Public Class FormTag
         sender.Cursor = Cursors.Default
     End Sub
 
-    Private Sub miRemove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miRemove.Click
+    Private Sub miRemove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miRemove.Click, lblRemoveIcon.MouseClick
         RemoveTag()
         FormMain.PwkModifyFlag = True
         ' The removal is saved immediately.

@@ -94,7 +94,7 @@ Partial Public Class FormTag
     ''' <param name="e">引数</param>
     ''' <remarks>背景色の変更処理を行う。変更はデータベースに反映する</remarks>
     Private Sub miBackColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
-                Handles miBackColor.Click
+                Handles miBackColor.Click, lblColorIcon.MouseClick
         ChangeBackColor()
     End Sub
     ''' <summary>
@@ -415,7 +415,7 @@ Partial Public Class FormTag
     ''' <param name="sender">押されたメニュー</param>
     ''' <param name="e">引数</param>
     ''' <remarks></remarks>
-    Private Sub miPost_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miPost.Click
+    Private Sub miPost_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miPost.Click, lblPostIcon.MouseClick
         FormMain.PostDateProcess(Me, FormMain.PostUrl, FormMain.LoginId, FormMain.LoginPasswd, True)
     End Sub
 
@@ -776,7 +776,7 @@ Partial Public Class FormTag
     Public Function GetTodayDate(ByVal dt As DateTime) As Object
         ' Despite the name, this returns the given date at 00:00, not today's date.
         Dim todayDate As DateTime = New DateTime( _
-                Year(dt), Month(dt), Day(dt), _
+                Year(dt), Month(dt), DateAndTime.Day(dt), _
                 0, 0, 0)
         Return todayDate
     End Function
@@ -801,6 +801,306 @@ Partial Public Class FormTag
         If (index <> -1) Then
             FormMain.dgControl.Rows.Item(index).Selected = True
         End If
+    End Sub
+
+#Region " 進捗と目標日 "
+    ''' <summary>
+    ''' 記入済みのステージ。Ｐ→Ｄ→Ｃ→Ａの順に、前のステージが記入されていれば次を記入できる。
+    ''' </summary>
+    Public Function GetNowStageNo() As ENowStage
+        If m_tagItems.PlanText = "" Then Return ENowStage.ThemaStage
+        If m_tagItems.DoText = "" Then Return ENowStage.PlanStage
+        If m_tagItems.CheckText = "" Then Return ENowStage.DoStage
+        If m_tagItems.ActText = "" Then Return ENowStage.CheckStage
+        Return ENowStage.ActStage
+    End Function
+
+    ''' <summary>
+    ''' 付箋一覧の進捗欄に表示するステージ名
+    ''' </summary>
+    Public Function GetNowStage() As String
+        Return New String() {"タイトル", "Ｐｌａｎ", "Ｄｏ", "Ｃｈｅｃｋ", "Ａｃｔｉｏｎ"}(GetNowStageNo())
+    End Function
+
+    ''' <summary>
+    ''' 指定日から目標日までの期間（目標日当日は0日、過ぎていれば負）
+    ''' </summary>
+    Public Function GetDateSpan(ByVal dt As Date) As TimeSpan
+        Return GetTodayDate(m_tagItems.GoalDate).Subtract(GetTodayDate(dt))
+    End Function
+
+    ''' <summary>
+    ''' 今日から目標日までの残日数
+    ''' </summary>
+    Public Function GetFinalDays() As Integer
+        Return GetDateSpan(Today).Days
+    End Function
+
+    ''' <summary>
+    ''' 残日数をフッターに表示する
+    ''' </summary>
+    Public Sub ShowFinalDays()
+        Dim days As Integer = GetFinalDays()
+        Select Case days
+            Case 0
+                lblFinalDays.Text = "本日が目標日です"
+            Case Is < 0
+                lblFinalDays.Text = "目標日を" & -days & "日過ぎています"
+            Case Else
+                lblFinalDays.Text = "目標日まであと" & days & "日"
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' 重要度の☆（重要度選択の項目と同じ表記）
+    ''' </summary>
+    Public Function ShowPriorityStars() As String
+        Return New String("☆"c, m_tagItems.PriorityValue)
+    End Function
+#End Region
+
+#Region " シンプル表示／詳細表示 "
+    ''' <summary>
+    ''' シンプル表示の高さ（見出し、リンク、フッターのみ）
+    ''' </summary>
+    Public Function GetSimpleHeight() As Integer
+        Dim linkHeight As Integer = 0
+        If m_tagItems.FilePathText <> "" Then linkHeight = pnFilePath.Height
+        Return Height - pnlBase.Height + pnlHeader.Height + linkHeight + pnlFooter.Height
+    End Function
+
+    ''' <summary>
+    ''' 詳細表示の最小の高さ（ＰＤＣＡの見出し２行分を残す）
+    ''' </summary>
+    Public Function GetMinimumHeight() As Integer
+        Return Math.Max(MINIMIZE_SIZE_HEIGHT, GetSimpleHeight() + MINIMUM_PDCA_HEAD_HEIGHT * 2)
+    End Function
+
+    Public Sub SetSimpleMode()
+        m_tagItems.SimpleSizeFlag = True
+        miSimpleShow.Text = "詳細表示(&D)"
+        ttMsgHint.SetToolTip(lblResizeIcon, DETAIL_TOOL_TIP)
+        Me.MinimumSize = New Point(Me.MinimumSize.Width, 0)
+        Me.Height = GetSimpleHeight()
+        tpTag.BackgroundImage = Nothing
+    End Sub
+
+    Public Sub SetDetailMode()
+        m_tagItems.SimpleSizeFlag = False
+        miSimpleShow.Text = "シンプル表示(&S)"
+        ttMsgHint.SetToolTip(lblResizeIcon, SIMPLE_TOOL_TIP)
+        Me.Height = m_tagItems.TagHeight
+        Me.MinimumSize = New Point(Me.MinimumSize.Width, GetMinimumHeight())
+        tpTag.BackgroundImage = FormMain.BackImage
+    End Sub
+
+    Private Sub miSimpleShow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miSimpleShow.Click, lblResizeIcon.MouseClick
+        If m_tagItems.SimpleSizeFlag Then
+            SetDetailMode()
+        Else
+            SetSimpleMode()
+        End If
+        FormMain.PwkModifyFlag = True
+        FormMain.SaveXmlFile(FormMain.ESaveMode.RetryCancel)
+    End Sub
+
+    ''' <summary>
+    ''' 背景画像を外す（共有の背景画像を破棄する前に呼ぶ）
+    ''' </summary>
+    Public Sub SetImageNothing()
+        tpTag.BackgroundImage = Nothing
+    End Sub
+#End Region
+
+#Region " 編集 "
+    ''' <summary>
+    ''' タイトルを編集状態にする（新規作成時）
+    ''' </summary>
+    Public Sub TitleItemFocus()
+        m_tagNo = THEMA_TAG_NO
+        miItem_Click(Me, EventArgs.Empty)
+    End Sub
+
+    ''' <summary>
+    ''' Escキーで編集前の内容に戻して、Enterキーで編集を終える（複数行の入力欄のEnterは改行）
+    ''' </summary>
+    Private Sub tbItem_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) _
+                Handles tbItem.KeyDown, cbPriority.KeyDown, dtGoalDate.KeyDown, dtStartDate.KeyDown, Me.KeyDown
+        If Not m_editFlag Then Exit Sub
+        Select Case e.KeyCode
+            Case Keys.Escape
+                tbItem.Text = m_keepText
+                cbPriority.SelectedIndex = 5 - m_tagItems.PriorityValue
+                dtStartDate.Value = GetTodayDate(m_tagItems.StartDate)
+                dtGoalDate.Value = GetTodayDate(m_tagItems.GoalDate)
+            Case Keys.Enter
+                If sender Is tbItem AndAlso tbItem.Multiline Then Exit Sub
+            Case Else
+                Exit Sub
+        End Select
+        e.SuppressKeyPress = True
+        LostFocusProcess()
+    End Sub
+#End Region
+
+#Region " リンクファイル "
+    ''' <summary>
+    ''' リンクファイルの行を表示し直す
+    ''' </summary>
+    Public Sub RefleshLinkFile()
+        pnFilePath.Visible = (m_tagItems.FilePathText <> "")
+        lblFilePath.Text = FormMain.MinimizeFilePath(m_tagItems.FilePathText, lblFilePath, lblFilePath.Width)
+    End Sub
+
+    Private Sub SetLinkFile(ByVal filePath As String)
+        m_tagItems.FilePathText = filePath
+        RefleshLinkFile()
+        ' リンク行の有無で高さが変わる
+        If m_tagItems.SimpleSizeFlag Then
+            SetSimpleMode()
+        Else
+            SetDetailMode()
+        End If
+        FormMain.UpdateItems(Me)
+        FormMain.PwkModifyFlag = True
+        FormMain.SaveXmlFile(FormMain.ESaveMode.RetryCancel)
+    End Sub
+
+    Private Sub miFilePathSet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miFilePathSet.Click
+        FormMain.StopAlertMail()
+        FormMain.ofdLink.FileName = m_tagItems.FilePathText
+        If FormMain.ofdLink.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            SetLinkFile(FormMain.ofdLink.FileName)
+        End If
+        FormMain.StartAlertMail()
+    End Sub
+
+    Private Sub miFilePathDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miFilePathDelete.Click
+        SetLinkFile("")
+    End Sub
+
+    Private Sub lblFilePath_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblFilePath.Click
+        FormMain.ExecuteProcess(m_tagItems.FilePathText)
+    End Sub
+
+    Private Sub pnFilePath_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pnFilePath.Resize
+        If IsNothing(m_tagItems) = False Then RefleshLinkFile()
+    End Sub
+#End Region
+
+#Region " メール "
+    Private Shared ReadOnly MAIL_SECTION_HEADS() As String = {"【Ｐｌａｎ】", "【Ｄｏ】", "【Ｃｈｅｃｋ】", "【Ａｃｔｉｏｎ】"}
+
+    ''' <summary>
+    ''' 付箋をメールで送信する。送信先は履歴から選び、選んだ送信先は履歴に残す。
+    ''' </summary>
+    Private Sub miMail_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miMail.Click, lblMailIcon.MouseClick
+        Dim history As New ArrayList(FormMain.MailToHistory.Split(","c))
+        history.Insert(0, FormMain.MailAddressto)
+        FormMain.StopAlertMail()
+        DlgMailToSelect.tbList.Text = FormMain.MailAddressto
+        Dim mailTo As String = DlgMailToSelect.Execute(history)
+        FormMain.StartAlertMail()
+        If mailTo = "" Then Exit Sub
+        FormMain.MailToHistory = DlgMailToSelect.GetHistory(FormMain.INIT_MAIL_TO_HISTORY_LIMIT)
+        FormMain.PwkModifyFlag = True
+        FormMain.SaveXmlFile(FormMain.ESaveMode.RetryCancel)
+
+        Dim subject As String = m_tagItems.ThemaText
+        If FormMain.TitleFormatEnabled Then subject = FormMain.TitleFormatText & subject
+        Dim preCursor As Cursor = Cursor.Current
+        Cursor.Current = Cursors.WaitCursor
+        If FormMain.mailSendThread.MailSend(subject, GetMailText(), FormMain.MailAddressFrom, mailTo) Then
+            MessageBox.Show("メールを " & mailTo & " へ送信しました。", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Else
+            MessageBox.Show("メールの送信に失敗しました。" & vbCrLf & FormMain.mailSendThread.ErrorMessage, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End If
+        Cursor.Current = preCursor
+    End Sub
+
+    ''' <summary>
+    ''' メールで送る付箋の内容（ImportMailTextで付箋に戻せる形式）
+    ''' </summary>
+    Public Function GetMailText() As String
+        Dim texts() As String = {m_tagItems.PlanText, m_tagItems.DoText, m_tagItems.CheckText, m_tagItems.ActText}
+        Dim body As String = "タイトル：" & m_tagItems.ThemaText & vbCrLf & _
+                             "開始日：" & FormMain.GetDateStr(m_tagItems.StartDate) & vbCrLf & _
+                             "目標日：" & FormMain.GetDateStr(m_tagItems.GoalDate) & vbCrLf & _
+                             "重要度：" & m_tagItems.PriorityValue & " " & ShowPriorityStars() & vbCrLf
+        For i As Integer = 0 To 3
+            body &= vbCrLf & MAIL_SECTION_HEADS(i) & vbCrLf & texts(i) & vbCrLf
+        Next
+        Return body
+    End Function
+
+    ''' <summary>
+    ''' 本プログラムから送信された付箋のメールなら、その内容を付箋に取り込む
+    ''' </summary>
+    ''' <returns>取り込んだ場合True</returns>
+    Public Function ImportMailText(ByVal body As String) As Boolean
+        Dim lines() As String = body.Replace(vbCrLf, vbLf).Split(CChar(vbLf))
+        Dim heads() As String = {"タイトル：", "開始日：", "目標日：", "重要度："}
+        If lines.Length < heads.Length Then Return False
+        For i As Integer = 0 To heads.Length - 1
+            If Not lines(i).StartsWith(heads(i)) Then Return False
+            lines(i) = lines(i).Substring(heads(i).Length)
+        Next
+        Try
+            Dim startDate As Date = CDate(lines(1))
+            Dim goalDate As Date = CDate(lines(2))
+            m_tagItems.PriorityValue = CByte(lines(3).Split(" "c)(0))
+            m_tagItems.StartDate = startDate
+            m_tagItems.GoalDate = goalDate
+        Catch ex As Exception
+            Return False
+        End Try
+        m_tagItems.ThemaText = lines(0)
+        m_tagItems.PlanText = ""
+        ImportTextSep(String.Join(vbCrLf, lines, heads.Length, lines.Length - heads.Length))
+        SetDefaultProperty(m_tagItems)
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' 本文を【Ｐｌａｎ】【Ｄｏ】【Ｃｈｅｃｋ】【Ａｃｔｉｏｎ】の見出しで区切って各項目に入れる。
+    ''' 見出しの前の文はＰｌａｎに入れる。見出しがなければ何もしない。
+    ''' </summary>
+    Public Sub ImportTextSep(ByVal body As String)
+        Dim texts() As String = {"", "", "", "", ""}
+        Dim no As Integer = 0
+        For Each line As String In body.Replace(vbCrLf, vbLf).Split(CChar(vbLf))
+            Dim head As Integer = Array.IndexOf(MAIL_SECTION_HEADS, line.Trim())
+            If head >= 0 Then
+                no = head + 1
+            Else
+                texts(no) &= line & vbCrLf
+            End If
+        Next
+        If no = 0 Then Exit Sub
+        Dim trimChars() As Char = {CChar(vbCr), CChar(vbLf)}
+        m_tagItems.PlanText = (texts(0) & texts(1)).Trim(trimChars)
+        m_tagItems.DoText = texts(2).Trim(trimChars)
+        m_tagItems.CheckText = texts(3).Trim(trimChars)
+        m_tagItems.ActText = texts(4).Trim(trimChars)
+        SetDefaultProperty(m_tagItems)
+    End Sub
+#End Region
+
+    Private Sub miControl_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miControl.Click
+        FormMain.ShowControlScreen()
+    End Sub
+
+    Private Sub lblHelpIcon_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lblHelpIcon.MouseClick
+        FormMain.ShowOnlineHelp()
+    End Sub
+
+    ''' <summary>
+    ''' フッターの上端に区切り線を描く
+    ''' </summary>
+    Private Sub pnlFooter_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles pnlFooter.Paint
+        m_sharedPen.Color = Color.FromArgb(BackColor.R * 3 / 4, BackColor.G * 3 / 4, BackColor.B * 3 / 4)
+        m_sharedPen.DashStyle = DashStyle.Solid
+        e.Graphics.DrawLine(m_sharedPen, 0, 0, pnlFooter.Width, 0)
     End Sub
 
 End Class

@@ -15,7 +15,9 @@ Partial Public Class FormTag
     ''' Win32 call that returns the user's double-click interval in milliseconds, so timing follows
     ''' the system setting rather than a fixed value.
     ''' </summary>
-    Public Declare Function GetDoubleClickTime Lib "user32.dll" () As Integer
+    Public Shared Function GetDoubleClickTime() As Integer
+        Return SystemInformation.DoubleClickTime
+    End Function
 
 #End Region
 
@@ -89,6 +91,28 @@ Partial Public Class FormTag
     ''' </summary>
     Public Const VK_F4 As Integer = &H73
     '********************************************************************
+
+    'マウス押下位置の領域（GetTagAreaの升目の順）
+    Public Enum ETagArea As Byte
+        LeftTop
+        Top
+        RightTop
+        Left
+        Center
+        Right
+        LeftBottom
+        Bottom
+        RightBottom
+    End Enum
+
+    '記入済みのステージ（次に書くべきステージの一つ前）
+    Public Enum ENowStage As Byte
+        ThemaStage
+        PlanStage
+        DoStage
+        CheckStage
+        ActStage
+    End Enum
 #End Region
 
 #Region "変数"
