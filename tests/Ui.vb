@@ -1,0 +1,111 @@
+Imports System.IO
+Imports System.Reflection
+
+''' <summary>
+''' Test helper: starts the program afresh on the test thread, answers its message boxes from a queue
+''' (OK when the queue is empty) keeping their texts, runs an action once a given window shows, and
+''' pumps messages while a test waits.
+''' </summary>
+Module Ui
+    Public ReadOnly Messages As New List(Of String)
+    Public ReadOnly Answers As New Queue(Of DialogResult)
+    Private ReadOnly Actions As New List(Of KeyValuePair(Of Form, Action))
+    Private WithEvents Ticker As Timer
+
+    Public ReadOnly Property Forms As Global.pdcapost.My.MyProject.MyForms
+        Get
+            Return Global.pdcapost.My.MyProject.Forms
+        End Get
+    End Property
+
+    Public ReadOnly Property Main As FormMain
+        Get
+            Return Forms.FormMain
+        End Get
+    End Property
+
+    ''' <summary>No program window, no data file, an empty main window with defaults and this password.</summary>
+    Public Sub FreshStart(Optional ByVal passwd As String = "pass1234", Optional ByVal keepFiles As Boolean = False)
+        Restart()
+        If Not keepFiles Then
+            For Each f As String In {Main.GetPwdFilePath(), Main.GetPwkFilename(), Main.GetPwkBakupFilename()}
+                File.Delete(f)
+            Next
+        End If
+        Main.InitXmlFile()
+        Main.SplashFlag = False
+        Main.SetPasswd = Main.Md5EncryptString(passwd)
+        Main.XmlEnabled = True
+    End Sub
+
+    ''' <summary>Closes every program window, as at the end of a run, so the next access starts anew.</summary>
+    Public Sub Restart()
+        If Ticker IsNot Nothing Then Ticker.Dispose()
+        Ticker = New Timer With {.Interval = 50, .Enabled = True}
+        Messages.Clear()
+        Answers.Clear()
+        Actions.Clear()
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If TypeOf f Is FormTag Then f.Dispose()
+        Next
+        With Forms
+            .FormMain = Nothing
+            .FormConfig = Nothing
+            .FormPasswd = Nothing
+            .FormAlert = Nothing
+            .FormSplash = Nothing
+            .FormFont = Nothing
+            .DlgMailToSelect = Nothing
+        End With
+    End Sub
+
+    Public Sub WhenShown(ByVal form As Form, ByVal action As Action)
+        Actions.Add(New KeyValuePair(Of Form, Action)(form, action))
+    End Sub
+
+    Public Function WaitFor(ByVal done As Func(Of Boolean), Optional ByVal seconds As Integer = 20) As Boolean
+        Dim limit As Date = Now.AddSeconds(seconds)
+        Do Until done() OrElse Now > limit
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+        Return done()
+    End Function
+
+    ''' <summary>The notes in the main list, top row first.</summary>
+    Public Function Notes() As List(Of FormTag)
+        Return Main.dgControl.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CType(r.Cells(17).Value, FormTag)).ToList()
+    End Function
+
+    ''' <summary>What the window manager does when a window becomes active (Xvfb has none).</summary>
+    Public Sub Activate(ByVal form As Form)
+        Raise(form, "OnActivated", EventArgs.Empty)
+    End Sub
+
+    ''' <summary>A left click as the control sees it (mouse down, then up).</summary>
+    Public Sub Click(ByVal control As Control)
+        Raise(control, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+        Raise(control, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+    End Sub
+
+    Public Sub Press(ByVal control As Control, ByVal key As Keys)
+        Raise(control, "OnKeyDown", New KeyEventArgs(key))
+    End Sub
+
+    Public Sub Raise(ByVal target As Object, ByVal method As String, ByVal e As EventArgs)
+        target.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(target, {e})
+    End Sub
+
+    Private Sub Ticker_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Ticker.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If f.Visible AndAlso f.GetType().Name = "MessageBoxForm" AndAlso Not f.Disposing Then
+                Messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+                f.DialogResult = If(Answers.Count > 0, Answers.Dequeue(), DialogResult.OK)
+            End If
+        Next
+        For Each pending In Actions.Where(Function(a) a.Key.Visible).ToList()
+            Actions.Remove(pending)
+            pending.Key.BeginInvoke(pending.Value)
+        Next
+    End Sub
+End Module
