@@ -2,13 +2,6 @@ Imports System.IO
 
 ''' <summary>Start, password and data (jobs 1-4, 7, 8).</summary>
 Public Class StartTests
-    Private Shared Function NewNote() As FormTag
-        Main.SetNewItem()
-        Dim note As FormTag = Notes()(0)
-        Activate(note)
-        Return note
-    End Function
-
     <Fact>
     Public Sub NewNoteOpensTitleEditorAndComesBackAfterRestart()
         FreshStart()

@@ -77,15 +77,25 @@ Module Ui
         Return Main.dgControl.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CType(r.Cells(17).Value, FormTag)).ToList()
     End Function
 
+    Public Function NewNote() As FormTag
+        Main.SetNewItem()
+        Dim note As FormTag = Notes().Last()
+        Activate(note)
+        Return note
+    End Function
+
     ''' <summary>What the window manager does when a window becomes active (Xvfb has none).</summary>
     Public Sub Activate(ByVal form As Form)
         Raise(form, "OnActivated", EventArgs.Empty)
     End Sub
 
-    ''' <summary>A left click as the control sees it (mouse down, then up).</summary>
+    ''' <summary>A left click as the control sees it.</summary>
     Public Sub Click(ByVal control As Control)
-        Raise(control, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
-        Raise(control, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+        Dim e As New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)
+        Raise(control, "OnMouseDown", e)
+        Raise(control, "OnClick", e)
+        Raise(control, "OnMouseClick", e)
+        Raise(control, "OnMouseUp", e)
     End Sub
 
     Public Sub Press(ByVal control As Control, ByVal key As Keys)
@@ -96,10 +106,30 @@ Module Ui
         target.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(target, {e})
     End Sub
 
+    ''' <summary>Answers one of the program's file dialogs with this path once it shows.</summary>
+    Public Sub AnswerFileDialog(ByVal dialog As FileDialog, ByVal path As String)
+        WhenShown(CType(Field(dialog, "form"), Form), Sub()
+                                                          CType(Field(dialog, "fileNameComboBox"), ComboBox).Text = path
+                                                          CType(Field(dialog, "openSaveButton"), Button).PerformClick()
+                                                      End Sub)
+    End Sub
+
+    Public Function Field(ByVal target As Object, ByVal name As String) As Object
+        Dim t As Type = target.GetType()
+        Do While t.GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance) Is Nothing
+            t = t.BaseType
+        Loop
+        Return t.GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(target)
+    End Function
+
+    Public Sub DoubleClick(ByVal control As Control)
+        Raise(control, "OnMouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0))
+    End Sub
+
     Private Sub Ticker_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Ticker.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If f.Visible AndAlso f.GetType().Name = "MessageBoxForm" AndAlso Not f.Disposing Then
-                Messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+                Messages.Add(CStr(Field(f, "msgbox_text")))
                 f.DialogResult = If(Answers.Count > 0, Answers.Dequeue(), DialogResult.OK)
             End If
         Next
