@@ -54,7 +54,7 @@ Public Class CMailSendThread
             End Using
             Return True
         Catch ex As Exception
-            ErrorMessage = ex.Message
+            ErrorMessage = ex.Message & If(ex.InnerException Is Nothing, "", vbCrLf & ex.InnerException.Message)
             Return False
         End Try
     End Function
@@ -64,6 +64,8 @@ Public Class CMailSendThread
     '---------------------------------------------------------------------
     Public Shared Sub PostMessage(ByVal hWnd As IntPtr, ByVal msg As Integer)
         Dim c As Control = Control.FromHandle(hWnd)
+        ' PostMessageと同じく、もう無いウインドウには何も届けない
+        If c Is Nothing OrElse Not c.IsHandleCreated Then Return
         c.BeginInvoke(New MethodInvoker(Sub() c.WindowTarget.OnMessage(Message.Create(hWnd, msg, IntPtr.Zero, IntPtr.Zero))))
     End Sub
 End Class

@@ -40,6 +40,7 @@ Module Ui
 
     ''' <summary>Closes every program window, as at the end of a run, so the next access starts anew.</summary>
     Public Sub Restart()
+        Settle()
         If Ticker IsNot Nothing Then Ticker.Dispose()
         Ticker = New Timer With {.Interval = 50, .Enabled = True}
         Messages.Clear()
@@ -63,6 +64,14 @@ Module Ui
         Actions.Add(New KeyValuePair(Of Form, Action)(form, action))
     End Sub
 
+    ''' <summary>Lets windows that are opening or closing finish (Mono's X11 layer can lose a dialog otherwise).</summary>
+    Public Sub Settle()
+        For i As Integer = 1 To 10
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Next
+    End Sub
+
     Public Function WaitFor(ByVal done As Func(Of Boolean), Optional ByVal seconds As Integer = 20) As Boolean
         Dim limit As Date = Now.AddSeconds(seconds)
         Do Until done() OrElse Now > limit
@@ -75,6 +84,28 @@ Module Ui
     ''' <summary>The notes in the main list, top row first.</summary>
     Public Function Notes() As List(Of FormTag)
         Return Main.dgControl.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CType(r.Cells(17).Value, FormTag)).ToList()
+    End Function
+
+    Public Const MAILDIR As String = "/tmp/pdcapost-servers/mail/Maildir"
+
+    ''' <summary>Mail settings pointing at the local servers of servers.sh.</summary>
+    Public Sub UseLocalMailServers(Optional ByVal smtpPort As String = "2525")
+        Main.SmtpServer = "127.0.0.1"
+        Main.SmtpPort = smtpPort
+        Main.MailAddressFrom = "pdca@localhost"
+        Main.MailAddressto = "pdca@localhost"
+        Main.InitMailThread()
+        For Each f As String In MailFiles()
+            File.Delete(f)
+        Next
+    End Sub
+
+    Public Function MailsInBox() As List(Of MimeKit.MimeMessage)
+        Return MailFiles().Select(Function(f) MimeKit.MimeMessage.Load(f)).ToList()
+    End Function
+
+    Private Function MailFiles() As String()
+        Return Directory.GetFiles(MAILDIR & "/new").Concat(Directory.GetFiles(MAILDIR & "/cur")).ToArray()
     End Function
 
     Public Function NewNote() As FormTag
@@ -96,6 +127,11 @@ Module Ui
         Raise(control, "OnClick", e)
         Raise(control, "OnMouseClick", e)
         Raise(control, "OnMouseUp", e)
+    End Sub
+
+    ''' <summary>A button pressed, also on a window that is not shown.</summary>
+    Public Sub Push(ByVal button As Button)
+        Raise(button, "OnClick", EventArgs.Empty)
     End Sub
 
     Public Sub Press(ByVal control As Control, ByVal key As Keys)

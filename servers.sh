@@ -1,0 +1,62 @@
+#!/usr/bin/env bash
+# Local servers for the tests and for trying the program (see README.md):
+#   SMTP 127.0.0.1:2525 (aiosmtpd), storing every mail in the Maildir below;
+#   POP3 127.0.0.1:1110 and POP3S 127.0.0.1:1995 (dovecot) serving that Maildir,
+#        user "pdca", password "pdcapass" (USER/PASS and APOP);
+#   the PDCA map stand-in on http://127.0.0.1:8088/ (stubs/pdcamap).
+# Usage: servers.sh start|stop      Needs root (dovecot) and the Debian packages in README.md.
+set -euo pipefail
+root=/tmp/pdcapost-servers
+mail=$root/mail
+stop() {
+  [ -f $root/dovecot/run/master.pid ] && kill "$(cat $root/dovecot/run/master.pid)" 2>/dev/null || true
+  pkill -f "aiosmtpd -n -l 127.0.0.1:2525" 2>/dev/null || true
+  pkill -f "pdcamap.exe" 2>/dev/null || true
+  sleep 1
+}
+if [ "${1:-}" = stop ]; then stop; exit 0; fi
+stop
+mkdir -p $mail/Maildir/{new,cur,tmp} $root/dovecot/run
+chown -R nobody:nogroup $mail
+if [ ! -f $root/cert.pem ]; then
+  openssl req -x509 -newkey rsa:2048 -nodes -days 3650 -subj /CN=127.0.0.1 \
+    -addext "subjectAltName=IP:127.0.0.1,DNS:localhost" -keyout $root/key.pem -out $root/cert.pem 2>/dev/null
+  cert-sync --quiet --user $root/cert.pem
+fi
+echo "pdca:{PLAIN}pdcapass" > $root/dovecot/users
+cat > $root/dovecot/dovecot.conf <<CONF
+protocols = pop3
+listen = 127.0.0.1
+base_dir = $root/dovecot/run
+state_dir = $root/dovecot/run
+log_path = $root/dovecot/log
+ssl = yes
+ssl_cert = <$root/cert.pem
+ssl_key = <$root/key.pem
+disable_plaintext_auth = no
+auth_mechanisms = plain apop
+passdb {
+  driver = passwd-file
+  args = $root/dovecot/users
+}
+userdb {
+  driver = static
+  args = uid=nobody gid=nogroup home=$mail
+}
+mail_location = maildir:$mail/Maildir
+pop3_uidl_format = %08Xu%08Xv
+service pop3-login {
+  inet_listener pop3 {
+    port = 1110
+  }
+  inet_listener pop3s {
+    port = 1995
+    ssl = yes
+  }
+}
+CONF
+dovecot -c $root/dovecot/dovecot.conf
+runuser -u nobody -- /usr/bin/python3 -m aiosmtpd -n -l 127.0.0.1:2525 -c aiosmtpd.handlers.Mailbox $mail/Maildir \
+  > $root/smtp.log 2>&1 &
+sleep 1
+echo "servers started; mail in $mail/Maildir"
