@@ -12,6 +12,7 @@ stop() {
   [ -f $root/dovecot/run/master.pid ] && kill "$(cat $root/dovecot/run/master.pid)" 2>/dev/null || true
   pkill -f "aiosmtpd -n -l 127.0.0.1:2525" 2>/dev/null || true
   pkill -f "pdcamap.exe" 2>/dev/null || true
+  while pgrep -f "dovecot -c $root" >/dev/null; do sleep 0.2; done
   sleep 1
 }
 if [ "${1:-}" = stop ]; then stop; exit 0; fi
@@ -55,8 +56,10 @@ service pop3-login {
   }
 }
 CONF
-dovecot -c $root/dovecot/dovecot.conf
+dovecot -c $root/dovecot/dovecot.conf > $root/dovecot-start.log 2>&1
 runuser -u nobody -- /usr/bin/python3 -m aiosmtpd -n -l 127.0.0.1:2525 -c aiosmtpd.handlers.Mailbox $mail/Maildir \
   > $root/smtp.log 2>&1 &
+dotnet build -v q "$(dirname "$0")/stubs/pdcamap" -o $root/pdcamap > $root/pdcamap-build.log 2>&1
+mono $root/pdcamap/pdcamap.exe 8088 pdca pdcapass 1.0.0 > $root/pdcamap.log 2>&1 &
 sleep 1
-echo "servers started; mail in $mail/Maildir"
+echo "servers started; mail in $mail/Maildir, notes posted to the PDCA map in $root/pdcamap.log"

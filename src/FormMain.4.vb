@@ -323,6 +323,7 @@ Partial Public Class FormMain
         crypter.SetEncryptKey(m_setPasswd)
         ' 各データの書込み
         xmlWtr.WriteElementString(ELE_POST_URL, crypter.EncryptStringData(m_postUrl))
+        xmlWtr.WriteElementString(ELE_HELP_URL, crypter.EncryptStringData(m_helpUrl))
         xmlWtr.WriteElementString(ELE_LOGIN_ID, crypter.EncryptStringData(m_loginId))
         xmlWtr.WriteElementString(ELE_LOGIN_PASSWD, crypter.EncryptStringData(m_loginPasswd))
         xmlWtr.WriteElementString(ELE_HEAD_SHOW_FLAG, crypter.EncryptStringData(CStr(m_headShowFlag)))

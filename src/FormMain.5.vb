@@ -26,6 +26,7 @@ Partial Public Class FormMain
 
 
         m_postUrl = GetDataByXML(doc, ELE_POST_URL, "", crypter)
+        m_helpUrl = GetDataByXML(doc, ELE_HELP_URL, INIT_HELP_URL, crypter)
         m_loginId = GetDataByXML(doc, ELE_LOGIN_ID, "", crypter)
         m_loginPasswd = GetDataByXML(doc, ELE_LOGIN_PASSWD, "", crypter)
         m_headShowFlag = GetDataByXML(doc, ELE_HEAD_SHOW_FLAG, True, crypter)

@@ -598,13 +598,13 @@ Partial Public Class FormMain
         If i < werray.Length Then
             Throw New System.Exception("最新バージョンの情報を正しく取得できませんでした。")
         End If
-        i = Math.Min(i, verray.Length)
+        i = Math.Min(i, werray.Length)
         For k As Integer = 0 To i - 1
             Try
                 ver = Int32.Parse(verray(k)) - Int32.Parse(werray(k))
             Catch ex As Exception
-                ' Any part that is not a number, or that has no matching part in the current
-                ' version, gives the same error for the caller to show.
+                ' Any part that is not a number gives the same error for the caller to show. Parts
+                ' past the current version's are not compared.
                 Throw New System.Exception("最新バージョンの情報を正しく取得できませんでした。")
             End Try
             If ver > 0 Then Return True

@@ -107,6 +107,7 @@ Public Class NoteTests
         Main.Visible = False
         note.miControl.PerformClick()
         Assert.True(Main.Visible)
+        Main.Visible = False
 
         Click(note.lblRemoveIcon)
         Assert.False(note.Visible)

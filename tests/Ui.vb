@@ -10,6 +10,7 @@ Module Ui
     Public ReadOnly Messages As New List(Of String)
     Public ReadOnly Answers As New Queue(Of DialogResult)
     Private ReadOnly Actions As New List(Of KeyValuePair(Of Form, Action))
+    Private ReadOnly Answered As New Dictionary(Of Form, Date)
     Private WithEvents Ticker As Timer
 
     Public ReadOnly Property Forms As Global.pdcapost.My.MyProject.MyForms
@@ -46,11 +47,16 @@ Module Ui
         Messages.Clear()
         Answers.Clear()
         Actions.Clear()
+        Answered.Clear()
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If TypeOf f Is FormTag Then f.Dispose()
         Next
+        ' The old main window is put away, not disposed: under Mono, disposing a main window that has
+        ' been shown by ShowControlScreen loses the second of two later message boxes.
+        Main.StopAlertMail()
+        Main.Visible = False
+        Forms.GetType().GetField("m_FormMain", BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(Forms, Nothing)
         With Forms
-            .FormMain = Nothing
             .FormConfig = Nothing
             .FormPasswd = Nothing
             .FormAlert = Nothing
@@ -164,9 +170,16 @@ Module Ui
 
     Private Sub Ticker_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Ticker.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If f.Visible AndAlso f.GetType().Name = "MessageBoxForm" AndAlso Not f.Disposing Then
+            If f.Visible AndAlso f.GetType().Name = "MessageBoxForm" AndAlso Not Answered.ContainsKey(f) Then
+                Answered(f) = Now
+            ElseIf f.Visible AndAlso Answered.ContainsKey(f) AndAlso Answered(f) > Date.MinValue AndAlso Now > Answered(f).AddMilliseconds(150) Then
+                ' Answered after a moment, as a person does (Mono's X11 layer can lose a dialog that
+                ' closes at once), and from the message loop, as a click is.
+                Answered(f) = Date.MinValue
                 Messages.Add(CStr(Field(f, "msgbox_text")))
-                f.DialogResult = If(Answers.Count > 0, Answers.Dequeue(), DialogResult.OK)
+                Dim answer As DialogResult = If(Answers.Count > 0, Answers.Dequeue(), DialogResult.OK)
+                Dim box As Form = f
+                f.BeginInvoke(New MethodInvoker(Sub() box.DialogResult = answer))
             End If
         Next
         For Each pending In Actions.Where(Function(a) a.Key.Visible).ToList()
