@@ -615,6 +615,9 @@ Partial Public Class FormMain
     Private Sub FormMain_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' システムイベントを閉じる
         RemoveHandler SystemEvents.SessionEnding, AddressOf SystemEvent_SessionEnding
+        ' Under Mono a tray icon still shown at exit is taken down by its finalizer after the display
+        ' has gone, which spins or throws; taking it down here, as at session end, avoids that.
+        niTask.Visible = False
     End Sub
 
     ''' <summary>

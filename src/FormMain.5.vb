@@ -118,7 +118,9 @@ Partial Public Class FormMain
         ' that enum's values.
         m_backgroundLayout = CType(GetDataByXML(doc, ELE_BACKGROUND_LAYOUT, 1, crypter), EBackgroundLayout)
 
-        ' The window bounds are applied only after every value has been read.
+        ' The window bounds are applied only after every value has been read. Mono would centre the
+        ' window at its first showing (CenterScreen) over these; Windows has done that already.
+        Me.StartPosition = FormStartPosition.Manual
         Me.Left = m_mainLeft
         Me.Top = m_mainTop
         Me.Width = m_mainWidth

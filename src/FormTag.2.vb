@@ -94,6 +94,10 @@ Partial Public Class FormTag
         ' Mono keeps the anchored base panel at its size from before the caption was added, so it is
         ' fitted to the client area again here (on Windows it already fits).
         pnlBase.Size = ClientSize - New Size(pnlBase.Left * 2, pnlBase.Top * 2)
+        ' Windows activates a note as it is shown, which puts it last in AlOrders (FormTag_Activated).
+        ' Under Mono the window manager activates it later, or only the last of several shown at once.
+        FormMain.AlOrders.Remove(Me)
+        FormMain.AlOrders.Add(Me)
         'フォームの幅、高さを設定する
         Me.Width = m_tagItems.TagWidth
         ' In simple view the minimum height is dropped to zero before the height is set, so the
