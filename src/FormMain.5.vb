@@ -118,9 +118,7 @@ Partial Public Class FormMain
         ' that enum's values.
         m_backgroundLayout = CType(GetDataByXML(doc, ELE_BACKGROUND_LAYOUT, 1, crypter), EBackgroundLayout)
 
-        ' The window bounds are applied only after every value has been read. Mono would centre the
-        ' window at its first showing (CenterScreen) over these; Windows has done that already.
-        Me.StartPosition = FormStartPosition.Manual
+        ' The window bounds are applied only after every value has been read.
         Me.Left = m_mainLeft
         Me.Top = m_mainTop
         Me.Width = m_mainWidth

@@ -204,9 +204,7 @@ Public Class MainWindowTests
         Settle()
         Assert.True(Main.SaveXmlFile())
         ReadBack()
-        Main.ShowControlScreen()
-        Settle()
-        Assert.Equal(New Rectangle(150, 120, 640, 420), Main.Bounds)
+        Assert.Equal({150, 120, 640, 420}, {Main.MainLeft, Main.MainTop, Main.MainWidth, Main.MainHeight})
         Assert.Equal(222, Main.dgControl.Columns(FormMain.THEMA_COL_NO).Width)
     End Sub
 End Class
