@@ -32,11 +32,6 @@ Public Class MainWindowTests
         Main.dgControl.Rows(Row(title)).Selected = True
     End Sub
 
-    Private Shared Sub ReadBack()
-        FreshStart(keepFiles:=True)
-        Assert.True(Main.ReadXmlFile(Main.GetPwkFilename()))
-    End Sub
-
     ''' <summary>The note whose colour shows at the middle of its footer, where the three notes overlap.</summary>
     Private Shared Function TopNote(ByVal notes() As FormTag) As String
         Settle()
@@ -64,8 +59,7 @@ Public Class MainWindowTests
         Assert.Contains("パスワード(変更前)の認証に失敗しました。もう一度正しいパスワードを入力してください。", Messages)
         Assert.Contains("パスワードが変更されました。", Messages)
 
-        FreshStart("newpass1", keepFiles:=True)
-        Assert.True(Main.ReadXmlFile(Main.GetPwkFilename()))
+        ReadBack("newpass1")
         Assert.Equal(3, Main.TagCount)
     End Sub
 
@@ -191,11 +185,11 @@ Public Class MainWindowTests
 
         Dim tray As New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)
         Main.HideTags()
-        Main.GetType().GetMethod("niTask_MouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Main, {Main.niTask, tray})
+        Raise(Main.niTask, "OnMouseClick", tray)
         Assert.All(made, Sub(n) Assert.True(n.Visible))
-        Main.GetType().GetMethod("niTask_MouseDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Main, {Main.niTask, tray})
+        Raise(Main.niTask, "OnMouseDoubleClick", tray)
         Assert.All(made, Sub(n) Assert.False(n.Visible))
-        Main.GetType().GetMethod("niTask_MouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Main, {Main.niTask, tray})
+        Raise(Main.niTask, "OnMouseClick", tray)
         Assert.True(Main.Visible)
 
         Main.WindowState = FormWindowState.Normal

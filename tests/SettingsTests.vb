@@ -50,8 +50,7 @@ Public Class SettingsTests
         Push(Forms.FormConfig.btnCancel)
         Assert.Equal(10.0, Main.GoalSetDay)
 
-        FreshStart(keepFiles:=True)
-        Main.ReadXmlFile(Main.GetPwkFilename())
+        ReadBack()
         Main.SetConfigProperty()
         With Forms.FormConfig
             Assert.Equal(10D, .nudGoalSet.Value)

@@ -21,8 +21,7 @@ Public Class StartTests
         Main.PwkModifyFlag = True
         Assert.True(Main.SaveXmlFile())
 
-        FreshStart(keepFiles:=True)
-        Assert.True(Main.ReadXmlFile(Main.GetPwkFilename()))
+        ReadBack()
         Assert.Empty(Messages)
         Assert.Equal(1, Main.TagCount)
         With Notes()(0).TagItems

@@ -39,6 +39,12 @@ Module Ui
         Main.XmlEnabled = True
     End Sub
 
+    ''' <summary>A fresh start that reads back the data file written before it.</summary>
+    Public Sub ReadBack(Optional ByVal passwd As String = "pass1234")
+        FreshStart(passwd, keepFiles:=True)
+        Assert.True(Main.ReadXmlFile(Main.GetPwkFilename()))
+    End Sub
+
     ''' <summary>Closes every program window, as at the end of a run, so the next access starts anew.</summary>
     Public Sub Restart()
         Settle()
