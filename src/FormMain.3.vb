@@ -777,12 +777,11 @@ Partial Public Class FormMain
             Me.WindowState = m_formState
         End If
         '位置の復元
-        Me.Left = m_mainLeft
-        ' Position and size are applied after WindowState is set.
-        Me.Top = m_mainTop
+        ' Position and size are applied after WindowState is set, each pair at once: FormMain_Move
+        ' and FormMain_Resize store both values of a pair on each change.
+        Me.Location = New Point(m_mainLeft, m_mainTop)
         '大きさの復元
-        Me.Width = m_mainWidth
-        Me.Height = m_mainHeight
+        Me.Size = New Size(m_mainWidth, m_mainHeight)
         '最前面に表示
         Me.TopMost = True
         ' Dropping TopMost right after setting it brings the window to the front once without

@@ -118,12 +118,11 @@ Partial Public Class FormMain
         ' that enum's values.
         m_backgroundLayout = CType(GetDataByXML(doc, ELE_BACKGROUND_LAYOUT, 1, crypter), EBackgroundLayout)
 
-        ' The window bounds are applied only after every value has been read. Mono counts a window
-        ' not yet shown as minimized and centres it after Load, so it is made Normal and Manual
-        ' first. Left and Top are set together: FormMain_Move stores both on each move.
-        Me.WindowState = FormWindowState.Normal
+        ' The window bounds are applied only after every value has been read. Mono centres the
+        ' window after Load unless its start position is Manual.
         Me.StartPosition = FormStartPosition.Manual
-        Me.Location = New Point(m_mainLeft, m_mainTop)
+        Me.Left = m_mainLeft
+        Me.Top = m_mainTop
         Me.Width = m_mainWidth
         Me.Height = m_mainHeight
 

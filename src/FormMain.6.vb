@@ -115,6 +115,9 @@ Partial Public Class FormMain
 
             If m_formVisible Then
                 Me.WindowState = m_formState
+                ' The form starts minimized (designer), so the bounds read above are its restore
+                ' bounds; Mono does not apply them when a window not yet shown is restored.
+                If m_formState = FormWindowState.Normal Then Me.Bounds = Me.RestoreBounds
                 Me.ShowInTaskbar = True
             Else
                 Me.ShowInTaskbar = False

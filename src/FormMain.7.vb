@@ -316,8 +316,8 @@ Partial Public Class FormMain
     End Sub
 
     Private Sub FormMain_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
-        ' Mono reports a form that is not shown yet as minimized, so nothing is recorded until the
-        ' data has been loaded.
+        ' The form starts minimized (designer) and Mono raises Resize for the bounds set while
+        ' loading, so nothing is recorded until the data has been loaded.
         If m_formVisible = True AndAlso m_xmlEnabled Then
             If WindowState = FormWindowState.Normal Then
                 ' 位置とサイズを保存

@@ -189,11 +189,14 @@ Public Class MainWindowTests
         Assert.All(made, Sub(n) Assert.True(n.Visible))
         Raise(Main.niTask, "OnMouseDoubleClick", tray)
         Assert.All(made, Sub(n) Assert.False(n.Visible))
+        Main.MainLeft = 150
+        Main.MainTop = 120
+        Main.MainWidth = 640
+        Main.MainHeight = 420
         Raise(Main.niTask, "OnMouseClick", tray)
         Assert.True(Main.Visible)
+        Assert.Equal(New Rectangle(150, 120, 640, 420), Main.Bounds)
 
-        Main.WindowState = FormWindowState.Normal
-        Main.Bounds = New Rectangle(150, 120, 640, 420)
         Main.dgControl.Columns(FormMain.THEMA_COL_NO).Width = 222
         Settle()
         Assert.True(Main.SaveXmlFile())
