@@ -200,14 +200,7 @@ Public Class MainWindowTests
         Main.dgControl.Columns(FormMain.THEMA_COL_NO).Width = 222
         Settle()
         Assert.True(Main.SaveXmlFile())
-        Restart()
-        WhenShown(Forms.FormPasswd, Sub()
-                                        Forms.FormPasswd.tbSetInput.Text = "pass1234"
-                                        Forms.FormPasswd.tbRetype.Text = "pass1234"
-                                        Forms.FormPasswd.btnOK.PerformClick()
-                                    End Sub)
-        Main.Show()
-        Assert.True(WaitFor(Function() Main.XmlEnabled))
+        StartSettingPassword("pass1234")
         Settle()
         Assert.Equal(New Rectangle(150, 120, 640, 420), Main.Bounds)
         Assert.Equal({150, 120, 640, 420}, {Main.MainLeft, Main.MainTop, Main.MainWidth, Main.MainHeight})

@@ -38,14 +38,7 @@ Public Class StartTests
     <Fact>
     Public Sub FirstRunPasswordIsAcceptedOnTheNextStartAndAWrongOneIsNot()
         FreshStart()
-        Restart()
-        WhenShown(Forms.FormPasswd, Sub()
-                                                     Forms.FormPasswd.tbSetInput.Text = "abcd1234"
-                                                     Forms.FormPasswd.tbRetype.Text = "abcd1234"
-                                                     Forms.FormPasswd.btnOK.PerformClick()
-                                                 End Sub)
-        Main.Show()
-        Assert.True(WaitFor(Function() Main.XmlEnabled))
+        StartSettingPassword("abcd1234")
         Assert.True(File.Exists(Main.GetPwdFilePath()))
 
         Restart()

@@ -45,6 +45,18 @@ Module Ui
         Assert.True(Main.ReadXmlFile(Main.GetPwkFilename()))
     End Sub
 
+    ''' <summary>Starts the program through FormMain_Load with no password file, setting this password.</summary>
+    Public Sub StartSettingPassword(ByVal passwd As String)
+        Restart()
+        WhenShown(Forms.FormPasswd, Sub()
+                                        Forms.FormPasswd.tbSetInput.Text = passwd
+                                        Forms.FormPasswd.tbRetype.Text = passwd
+                                        Forms.FormPasswd.btnOK.PerformClick()
+                                    End Sub)
+        Main.Show()
+        Assert.True(WaitFor(Function() Main.XmlEnabled))
+    End Sub
+
     ''' <summary>Closes every program window, as at the end of a run, so the next access starts anew.</summary>
     Public Sub Restart()
         Settle()
