@@ -607,7 +607,7 @@ Partial Public Class FormMain
                 ' past the current version's are not compared.
                 Throw New System.Exception("最新バージョンの情報を正しく取得できませんでした。")
             End Try
-            If ver > 0 Then Return True
+            If ver <> 0 Then Return ver > 0
         Next
         Return False
     End Function

@@ -136,6 +136,7 @@ Public Class SettingsTests
     <Theory>
     <InlineData(8092, "1.0.1", "最新のバージョン : 1.0.1")>
     <InlineData(8093, "1.0.0.9", "ソフトウエアの更新はありません。")>
+    <InlineData(8095, "0.9.5", "ソフトウエアの更新はありません。")>
     <InlineData(8094, "1.x", "バージョン情報の確認に失敗しました。")>
     Public Sub TheUpdateCheckComparesTheLatestVersion(ByVal port As Integer, ByVal latest As String, ByVal message As String)
         Dim server As Process = StartPdcaMap(port, latest)
