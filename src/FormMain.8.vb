@@ -506,9 +506,12 @@ Partial Public Class FormMain
                 Me.mailSendThread.ErrorMessage & CHAR_CR_LF & CHAR_CR_LF & _
                 "今すぐ環境設定を行いますか？", Application.ProductName & " - メール送信", _
                 MessageBoxButtons.YesNo, MessageBoxIcon.Error) = DialogResult.Yes Then
-                ' Choosing Yes also turns off automatic receiving until it is set again.
+                ' Choosing Yes also turns off automatic receiving until it is set again. As from the
+                ' menu, the alert timers and the tray menu are paused around the dialog.
+                StopAlertMail()
                 FormConfig.ShowConfigInternet()
                 Me.m_pop3AutoCreate = False
+                StartAlertMail()
             End If
         End If
         Me.tmrMailReceive.Enabled = Me.m_pop3AutoCreate

@@ -35,14 +35,27 @@ Public Class MailSendTests
     End Sub
 
     <Fact>
-    Public Sub AFailedAlertMailIsReportedAndLeavesTheNoteUnmarked()
+    Public Sub AFailedAlertMailIsReportedAndLeavesTheNoteUnmarkedAndTheOfferedSettingsRestartTheAlerts()
         Dim note As FormTag = NoteDueTomorrow()
         UseLocalMailServers(smtpPort:="2999")
         Main.AlertWindowEnabled = False
-        Answers.Enqueue(DialogResult.No)
+        Main.SetConfigProperty()
+        Dim applied As Boolean = False
+        Answers.Enqueue(DialogResult.Yes)
+        WhenShown(Forms.FormConfig, Sub()
+                                        Forms.FormConfig.cbSmtpPort.Text = "2525"
+                                        Push(Forms.FormConfig.btnOK)
+                                        applied = True
+                                    End Sub)
         AlertTick()
         Assert.True(WaitFor(Function() Messages.Any(Function(m) m.StartsWith("通知メールの送信中にエラーが発生しました。"))))
         Assert.False(note.TagItems.AlertMailFlag)
+
+        ' After the port is put right, the alerts and the tray menu run again.
+        Assert.True(WaitFor(Function() applied AndAlso Main.cmMenu.Enabled AndAlso Main.tmrAlertMail.Enabled))
+        AlertTick()
+        Assert.True(WaitFor(Function() note.TagItems.AlertMailFlag))
+        Assert.Single(MailsInBox())
     End Sub
 
     <Fact>
