@@ -118,7 +118,14 @@ Partial Public Class FormMain
                 ' The form starts minimized (designer), so the bounds read above are its restore
                 ' bounds; Mono does not apply them when a window not yet shown is restored.
                 If m_formState = FormWindowState.Normal Then Me.Bounds = Me.RestoreBounds
+                ' ShowInTaskbar recreates the window with the form's Enabled, which the splash has
+                ' set False. Mono passes a later Enabled on to the window only once the form has left
+                ' the application context, as a modal dialog (the password window) makes it do; so
+                ' the window is recreated enabled and the form disabled again for the splash.
+                Dim splashEnabled As Boolean = Me.Enabled
+                Me.Enabled = True
                 Me.ShowInTaskbar = True
+                Me.Enabled = splashEnabled
             Else
                 Me.ShowInTaskbar = False
             End If

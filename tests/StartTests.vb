@@ -56,6 +56,29 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub WithoutThePasswordWindowTheMainWindowTakesInputOnceTheSplashHasGone()
+        FreshStart()
+        Main.ConfirmFlag = False
+        Main.SplashFlag = True
+        Main.PasswdModifyFlag = True
+        Assert.True(Main.SaveXmlFile())
+
+        ' Started as the program starts it, in Application.Run, which joins the main window to the
+        ' application context; the window takes input once Mono's window under it is enabled.
+        Restart()
+        Dim run As New ApplicationContext(Main)
+        Dim takesInput As Boolean = False
+        WhenShown(Main, Sub()
+                            WaitFor(Function() Main.Enabled AndAlso Not Forms.FormSplash.Visible)
+                            Dim xplatUI As Type = GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUI")
+                            takesInput = CBool(xplatUI.GetMethod("IsEnabled", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).Invoke(Nothing, {Main.Handle}))
+                            run.ExitThread()
+                        End Sub)
+        Application.Run(run)
+        Assert.True(takesInput)
+    End Sub
+
+    <Fact>
     Public Sub AStepOpensOnlyAfterTheStepBeforeItHasText()
         FreshStart()
         Dim note As FormTag = NewNote()
