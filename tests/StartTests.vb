@@ -68,12 +68,16 @@ Public Class StartTests
         Restart()
         Dim run As New ApplicationContext(Main)
         Dim takesInput As Boolean = False
-        WhenShown(Main, Sub()
-                            WaitFor(Function() Main.Enabled AndAlso Not Forms.FormSplash.Visible)
-                            Dim xplatUI As Type = GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUI")
-                            takesInput = CBool(xplatUI.GetMethod("IsEnabled", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).Invoke(Nothing, {Main.Handle}))
-                            run.ExitThread()
-                        End Sub)
+        Dim limit As Date = Now.AddSeconds(20)
+        Dim check As New Timer With {.Interval = 100}
+        AddHandler check.Tick, Sub()
+                                   If Not (Main.XmlEnabled AndAlso Main.Enabled AndAlso Not Forms.FormSplash.Visible) AndAlso Now < limit Then Exit Sub
+                                   check.Dispose()
+                                   Dim xplatUI As Type = GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUI")
+                                   takesInput = CBool(xplatUI.GetMethod("IsEnabled", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).Invoke(Nothing, {Main.Handle}))
+                                   run.ExitThread()
+                               End Sub
+        check.Start()
         Application.Run(run)
         Assert.True(takesInput)
     End Sub
