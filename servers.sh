@@ -8,12 +8,16 @@
 set -euo pipefail
 root=/tmp/pdcapost-servers
 mail=$root/mail
+# Each server's process id is kept in a file when it starts; stop ends exactly those processes.
 stop() {
-  [ -f $root/dovecot/run/master.pid ] && kill "$(cat $root/dovecot/run/master.pid)" 2>/dev/null || true
-  pkill -f "aiosmtpd -n -l 127.0.0.1:2525" 2>/dev/null || true
-  pkill -f "pdcamap.exe" 2>/dev/null || true
-  while pgrep -f "dovecot -c $root" >/dev/null; do sleep 0.2; done
-  sleep 1
+  for pidfile in $root/dovecot/run/master.pid $root/smtp.pid $root/pdcamap.pid; do
+    [ -f $pidfile ] || continue
+    pid=$(cat $pidfile)
+    if kill "$pid" 2>/dev/null; then
+      while kill -0 "$pid" 2>/dev/null; do sleep 0.2; done
+    fi
+    rm -f $pidfile
+  done
 }
 if [ "${1:-}" = stop ]; then stop; exit 0; fi
 stop
@@ -57,9 +61,11 @@ service pop3-login {
 }
 CONF
 dovecot -c $root/dovecot/dovecot.conf > $root/dovecot-start.log 2>&1
-runuser -u nobody -- /usr/bin/python3 -m aiosmtpd -n -l 127.0.0.1:2525 -c aiosmtpd.handlers.Mailbox $mail/Maildir \
-  > $root/smtp.log 2>&1 &
+setpriv --reuid=nobody --regid=nogroup --clear-groups /usr/bin/python3 -m aiosmtpd -n -l 127.0.0.1:2525 \
+  -c aiosmtpd.handlers.Mailbox $mail/Maildir > $root/smtp.log 2>&1 &
+echo $! > $root/smtp.pid
 dotnet build -v q "$(dirname "$0")/stubs/pdcamap" -o $root/pdcamap > $root/pdcamap-build.log 2>&1
 mono $root/pdcamap/pdcamap.exe 8088 pdca pdcapass 1.0.0 > $root/pdcamap.log 2>&1 &
+echo $! > $root/pdcamap.pid
 sleep 1
 echo "servers started; mail in $mail/Maildir, notes posted to the PDCA map in $root/pdcamap.log"
