@@ -103,7 +103,8 @@ Public Class CTagWriter
     '戻値：なし
     '---------------------------------------------------------------------
     Public Sub CloseXml()
-        m_xmlWtr.Close()
+        ' Nothing when OpenXml failed, so the Finally in WriteXMLInfo still clears ExclusiveFlag.
+        If IsNothing(m_xmlWtr) = False Then m_xmlWtr.Close()
     End Sub
 
     '---------------------------------------------------------------------

@@ -84,6 +84,9 @@ Public Class DlgMailToSelect
     Private Sub EditToCheck()
         Dim tmp As ArrayList
         tmp = New ArrayList(Me.tbList.Text.Split(","c))
+        For i = 0 To tmp.Count - 1
+            tmp(i) = tmp(i).Trim
+        Next
         For Each li As System.Windows.Forms.ListViewItem In lvList.Items
             li.Checked = tmp.Contains(li.Text.Trim)
         Next

@@ -114,9 +114,8 @@ Partial Public Class FormConfig
         hoge = Cursor.Current
         cmd = New CMailSendThread
         cmd.hostname = tbSmtpServer.Text.Trim
-        ' Integer.Parse throws on an empty or non-numeric port. This happens before the Try, while
-        ' the cursor is still unchanged.
-        cmd.tcpport = Integer.Parse(cbSmtpPort.Text)
+        ' An empty port gives 0, which the mail library takes as the default SMTP port.
+        Integer.TryParse(cbSmtpPort.Text, cmd.tcpport)
         cmd.useSSL = cbSmtpUseSSL.Checked
         ' The account and password are passed as typed, without the trimming applied to the host.
         cmd.username = tbMailAccount.Text
@@ -332,6 +331,7 @@ Partial Public Class FormConfig
                     ' assignment. For example, 800x600 becomes 400x300, and 801*0.5 = 400.5 rounds
                     ' to even, giving 400.
                     bi = New Bitmap(im, im.Width * 0.5, im.Height * 0.5)
+                    im.Dispose()
                     pbBackground.BackgroundImage = bi
                     ' Index 0 means Tile and 1 means Stretch. With no selection (-1) the layout
                     ' already on the picture box stays unchanged.
@@ -387,6 +387,7 @@ Partial Public Class FormConfig
                 im = Image.FromFile(ofdBackground.FileName)
                 If IsNothing(im) = False Then
                     bi = New Bitmap(im, im.Width * 0.5, im.Height * 0.5)
+                    im.Dispose()
                     pbBackground.BackgroundImage = bi
                     Select Case cbBackgroundLayout.SelectedIndex
                         Case 0
@@ -499,6 +500,7 @@ Partial Public Class FormConfig
             im = Image.FromFile(tbFileName.Text)
             If IsNothing(im) = False Then
                 bi = New Bitmap(im, im.Width * 0.5, im.Height * 0.5)
+                im.Dispose()
                 pbBackground.BackgroundImage = bi
                 Select Case cbBackgroundLayout.SelectedIndex
                     Case 0
@@ -536,6 +538,7 @@ Partial Public Class FormConfig
             im = Image.FromFile(tbFileName.Text)
             If IsNothing(im) = False Then
                 bi = New Bitmap(im, im.Width * 0.5, im.Height * 0.5)
+                im.Dispose()
                 pbBackground.BackgroundImage = bi
                 Select Case cbBackgroundLayout.SelectedIndex
                     Case 0
@@ -698,9 +701,8 @@ Partial Public Class FormConfig
             Dim cmd As CMailReceiveThread
             cmd = New CMailReceiveThread
             cmd.hostname = Me.tbPop3Server.Text
-            ' CInt throws on an empty or non-numeric port. There is no Catch here, so the error
-            ' still propagates after Finally restores the cursor.
-            cmd.tcpport = CInt(Me.cbPop3Port.Text)
+            ' An empty port gives 0, which the mail library takes as the default POP3 port.
+            Integer.TryParse(Me.cbPop3Port.Text, cmd.tcpport)
             cmd.username = Me.tbPop3Account.Text
             cmd.password = Me.tbPop3Passwd.Text
             cmd.useAPOP = Me.cbPop3UseAPOP.Checked

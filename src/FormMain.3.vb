@@ -406,13 +406,19 @@ Partial Public Class FormMain
         'ウインドウ幅
         '
         Try
-            ' Lowering Minimum first lets a stored size below the control's range be shown, since
-            ' assigning a value outside Minimum..Maximum throws.
+            ' Lowering Minimum (or raising Maximum) first lets a stored size outside the control's
+            ' range be shown, since assigning a value outside Minimum..Maximum throws.
             If FormConfig.nudWidth.Minimum > m_tagItems.TagWidth Then
                 FormConfig.nudWidth.Minimum = m_tagItems.TagWidth
             End If
             If FormConfig.nudHeight.Minimum > m_tagItems.TagHeight Then
                 FormConfig.nudHeight.Minimum = m_tagItems.TagHeight
+            End If
+            If FormConfig.nudWidth.Maximum < m_tagItems.TagWidth Then
+                FormConfig.nudWidth.Maximum = m_tagItems.TagWidth
+            End If
+            If FormConfig.nudHeight.Maximum < m_tagItems.TagHeight Then
+                FormConfig.nudHeight.Maximum = m_tagItems.TagHeight
             End If
             ' A neighbouring value is set first so the assignment below is a real change and
             ' ValueChanged fires even if the control already held the stored size. CInt(True) is
@@ -469,6 +475,7 @@ Partial Public Class FormMain
 
                 End Select
             End If
+            sourceImage.Dispose()
         Else
             ' 背景ファイルは存在しない
             FormConfig.lblStatus.Text = "指定されたファイルは存在しません。"
@@ -509,7 +516,7 @@ Partial Public Class FormMain
         ' POP3サーバ １
         m_pop3Server = FormConfig.tbPop3Server.Text
         ' POP3サーバ ポート番号
-        m_pop3Port = CInt(FormConfig.cbPop3Port.Text)
+        Integer.TryParse(FormConfig.cbPop3Port.Text, m_pop3Port)
         ' POP3サーバー アカウント
         m_pop3Account = FormConfig.tbPop3Account.Text
         ' POP3サーバー パスワード

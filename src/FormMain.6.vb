@@ -395,6 +395,8 @@ Partial Public Class FormMain
     End Sub
 
     Private Sub tsmiFrontMove_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tsmiFrontMove.Click
+        ' An empty list has no current cell.
+        If dgControl.CurrentCell Is Nothing Then Exit Sub
         Dim rowid As Integer = dgControl.CurrentCell.RowIndex
 
         '論理削除状態の場合は処理をしない
@@ -408,6 +410,7 @@ Partial Public Class FormMain
     End Sub
 
     Private Sub tsmiBackMove_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tsmiBackMove.Click
+        If dgControl.CurrentCell Is Nothing Then Exit Sub
         Dim rowid As Integer = dgControl.CurrentCell.RowIndex
 
         '論理削除状態の場合は処理をしない
@@ -425,6 +428,7 @@ Partial Public Class FormMain
 
 
         ' --- 選択行検査
+        If dgControl.CurrentCell Is Nothing Then Exit Sub
         Dim intX As Integer = dgControl.CurrentCell.RowIndex
 
     End Sub

@@ -104,8 +104,6 @@ Partial Public Class FormMain
         ByVal MaxWidth As Integer) As String
         'MaxWidth以下に縮小する（戻り値は縮小後のテキストパス）
         Dim zWidthText As String, zDriveText As String, zFileText As String
-        Dim strFormat As New System.Drawing.StringFormat(System.Drawing.StringFormat.GenericTypographic)
-        Dim zg As Graphics = Graphics.FromHwnd(TextWidth_Control.Handle)
         Dim i As Integer
         Dim zBackSlash As Boolean       '最初に¥があった場合、Trueとする
 
@@ -136,6 +134,8 @@ Partial Public Class FormMain
         End If
 
         '必要に応じ間を省略
+        Dim strFormat As New System.Drawing.StringFormat(System.Drawing.StringFormat.GenericTypographic)
+        Dim zg As Graphics = Graphics.FromHwnd(TextWidth_Control.Handle)
         Dim zMeasure As Integer
         ' The first measurement uses the whole path, so a path that already fits is returned
         ' unchanged.
@@ -185,6 +185,8 @@ Partial Public Class FormMain
             zMesureText = zDriveText & zWidthText & zFileText
             zMeasure = zg.MeasureString(zMesureText, TextWidth_Control.Font, 65535, strFormat).Width
         Loop
+        zg.Dispose()
+        strFormat.Dispose()
         Return zMesureText
     End Function
 
@@ -308,8 +310,8 @@ Partial Public Class FormMain
         Me.mailSendThread.wm_complete = WM_USER_MAILSEND_COMPLETE
         Me.mailSendThread.wm_failure = WM_USER_MAILSEND_FAILURE
         Me.mailSendThread.hostname = Me.m_smtpServer
-        ' Throws if the stored port text is not a whole number.
-        Me.mailSendThread.tcpport = Integer.Parse(Me.m_smtpPort)
+        ' An empty port gives 0, the default SMTP port.
+        Integer.TryParse(Me.m_smtpPort, Me.mailSendThread.tcpport)
         Me.mailSendThread.useSSL = Me.m_smtpUseSSL
         Me.mailSendThread.username = MailAccount
         Me.mailSendThread.password = MailPasswd
@@ -445,6 +447,7 @@ Partial Public Class FormMain
                 End Try
             End With
         Next ' i.目のメール本文処理
+        webWork.Dispose()
         ' Kept as an OLE Automation date so it can be handed back to the receive thread by
         ' InitMailThread.
         Me.m_pop3LatestDate = mailReceiveThread.LatestDateTime.ToOADate

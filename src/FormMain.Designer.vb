@@ -173,7 +173,7 @@ Partial Class FormMain
         Me.cmUnread.HeaderText = "注目"
         Me.cmUnread.Name = "cmUnread"
         Me.cmUnread.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Automatic
-        Me.cmUnread.Width = INIT_STAGE_WIDTH
+        Me.cmUnread.Width = INIT_UNREAD_WIDTH
         '
         'cmTitle
         '

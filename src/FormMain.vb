@@ -425,7 +425,7 @@ Partial Public Class FormMain
     ''' <summary>
     ''' wFlag takes one of the GW_ constants declared above.
     ''' </summary>
-    Public Declare Function GetWindow Lib "user32.dll" (ByVal hWnd As IntPtr, ByVal wFlag As Long) As IntPtr
+    Public Declare Function GetWindow Lib "user32.dll" (ByVal hWnd As IntPtr, ByVal wFlag As Integer) As IntPtr
 
     ''' <summary>
     ''' This is the ANSI variant. lpString must already hold at least nMaxCount characters, and the

@@ -126,6 +126,8 @@ Public Class FormPasswd
                                             MessageBoxIcon.Hand)
                     End Select
                 Case EPasswdType.ChangePasswd
+                    ' The dialog stays open: the old password is still in force.
+                    retData = False
                     MessageBox.Show("パスワードの変更に失敗しました。書き込み先のハードディスク等に十分な空き容量があるか、他のアプリケーションで同名のファイルを使用中でないか等をご確認ください。", _
                                         Application.ProductName, _
                                         MessageBoxButtons.OK, _
@@ -183,13 +185,13 @@ Public Class FormPasswd
 
         Select Case mode
             Case EPasswdType.SetPasswd
-                tbConfirmInput.Focus()
+                tbSetInput.Focus()
                 Me.Text = Application.ProductName + "　－パスワード設定－"
                 lblTop.Text = "ＰＤＣＡデスクトップ付箋を起動するためにはパスワードを設定する必要があります。" +
                                 vbCrLf +
                                 "４文字以上のパスワードを設定してください。"
             Case EPasswdType.ConfirmPasswd
-                tbSetInput.Focus()
+                tbConfirmInput.Focus()
                 Me.Text = Application.ProductName + "　－パスワード確認－"
                 lblTop.Text = "ＰＤＣＡデスクトップ付箋にはパスワードが設定されています。" +
                                 vbCrLf +
@@ -272,12 +274,12 @@ Public Class FormPasswd
     Private Function MakePasswdFile(ByVal data As String, ByVal mode As EPasswdType) As Boolean
         ' 返り値
         Dim retData As Boolean
+        ' 保存時にエラー発生した時に戻すため
+        Dim backupPasswd As String = FormMain.SetPasswd
+        Dim backupPasswdModifyFlag As Boolean = FormMain.PasswdModifyFlag
 
         Try
             ' ファイル保存
-            ' 保存時にエラー発生した時に戻すため
-            Dim backupPasswd As String = FormMain.SetPasswd
-            Dim backupPasswdModifyFlag As Boolean = FormMain.PasswdModifyFlag
             Dim esaveMode As FormMain.ESaveMode = FormMain.ESaveMode.RetryCancel
 
             ' パスワード
@@ -302,6 +304,8 @@ Public Class FormPasswd
 
         Catch ex As Exception
             retData = False
+            FormMain.SetPasswd = backupPasswd
+            FormMain.PasswdModifyFlag = backupPasswdModifyFlag
             Throw ex
         End Try
     End Function

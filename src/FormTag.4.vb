@@ -575,8 +575,8 @@ Partial Public Class FormTag
         miOpacity0.Checked = False
         ' A case value of 7 (opacity 0.7) checks miOpacity30, so the menu names count
         ' transparency, not opacity. Keep this mapping in step with the Tag values that
-        ' miOpacity_Click multiplies by 0.1.
-        Select Case Opacity * 10
+        ' miOpacity_Click multiplies by 0.1 (3 * 0.1 * 10 is not exactly 3, hence CInt).
+        Select Case CInt(Opacity * 10)
             Case 1
                 miOpacity90.Checked = True
             Case 2

@@ -115,7 +115,7 @@ Public Class MailReceiveTests
             ' The certificate names localhost; Mono does not match its IP address entry.
             For Each c In {({"1110", "pdcapass", "False", "False"}), ({"1110", "pdcapass", "True", "False"}),
                            ({"1995", "pdcapass", "False", "True"}), ({"1110", "wrong", "False", "False"}),
-                           ({"1110", "wrong", "True", "False"})}
+                           ({"1110", "wrong", "True", "False"}), ({"", "pdcapass", "False", "False"})}
                 .tbPop3Server.Text = "localhost"
                 .cbPop3Port.Text = c(0)
                 .tbPop3Passwd.Text = c(1)
@@ -127,7 +127,7 @@ Public Class MailReceiveTests
         End With
         Assert.Equal(Enumerable.Repeat("サーバへの接続に成功しました。", 3), Messages.Take(3))
         Assert.All(Messages.Skip(3), Sub(m) Assert.StartsWith("サーバへの接続に失敗しました。", m))
-        Assert.Equal(5, Messages.Count)
+        Assert.Equal(6, Messages.Count)
     End Sub
 
     <Fact>

@@ -72,6 +72,13 @@ Public Class MailSendTests
         Push(Forms.FormConfig.btnSendTest)
         Assert.StartsWith("メールの送信に失敗しました。" & vbCrLf, Messages.Last())
         Assert.True(Messages.Last().Length > "メールの送信に失敗しました。".Length + 2)
+
+        ' An empty port is the default port (25, where nothing listens here), also once applied.
+        Forms.FormConfig.cbSmtpPort.Text = ""
+        Push(Forms.FormConfig.btnSendTest)
+        Assert.StartsWith("メールの送信に失敗しました。" & vbCrLf, Messages(2))
+        Push(Forms.FormConfig.btnOK)
+        Assert.Equal("", Main.SmtpPort)
     End Sub
 
     <Fact>
@@ -90,6 +97,15 @@ Public Class MailSendTests
         Assert.Equal(Main.TitleFormatText & "期限の付箋", mail.Subject)
         Assert.Equal(note.GetMailText(), mail.TextBody.Replace(vbCrLf, vbLf).Replace(vbLf, vbCrLf))
         Assert.Equal("pdca@localhost,old@localhost", Main.MailToHistory)
+    End Sub
+
+    <Fact>
+    Public Sub TheRecipientDialogChecksTheListedAddressesNamedInTheText()
+        FreshStart()
+        Forms.DlgMailToSelect.tbList.Text = "a@localhost, b@localhost"
+        WhenShown(Forms.DlgMailToSelect, Sub() Forms.DlgMailToSelect.Cancel_Button.PerformClick())
+        Assert.Equal("", Forms.DlgMailToSelect.Execute(New ArrayList From {"a@localhost", "b@localhost", "c@localhost"}))
+        Assert.Equal({True, True, False}, Forms.DlgMailToSelect.lvList.Items.Cast(Of ListViewItem)().Select(Function(i) i.Checked))
     End Sub
 
     <Fact>

@@ -129,6 +129,15 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub TheListMenuFrontAndBackDoNothingOnAnEmptyList()
+        FreshStart()
+        Raise(Main.cmControl, "OnOpening", New ComponentModel.CancelEventArgs())
+        Main.tsmiFrontMove.PerformClick()
+        Main.tsmiBackMove.PerformClick()
+        Assert.Equal(0, Main.dgControl.RowCount)
+    End Sub
+
+    <Fact>
     Public Sub NotesAreStackedByPriorityOrDaysAndOneIsMovedToTheFront()
         Dim made() As FormTag = ThreeNotes()
         For i As Integer = 0 To 2

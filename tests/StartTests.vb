@@ -36,6 +36,16 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub AWriteThatCannotOpenItsFileReportsWhyAndLaterSavesStillWrite()
+        FreshStart()
+        Dim writer As New CTagWriter(Path.Combine(Main.GetPwkDirPath(), "missing", "pdcapost.pwk"))
+        Assert.Throws(Of DirectoryNotFoundException)(Function() writer.WriteXMLInfo())
+        Main.PwkModifyFlag = True
+        Assert.True(Main.SaveXmlFile())
+        Assert.True(File.Exists(Main.GetPwkFilename()))
+    End Sub
+
+    <Fact>
     Public Sub FirstRunPasswordIsAcceptedOnTheNextStartAndAWrongOneIsNot()
         FreshStart()
         StartSettingPassword("abcd1234")
