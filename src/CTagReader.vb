@@ -89,23 +89,23 @@ Public Class CTagReader
                 FormMain.dgControl.Rows.Insert(0, 1)
                 ' Each note is inserted at row 0, so after the loop the last note read sits at the
                 ' top. Column 17 holds the FormTag.
-                FormMain.dgControl.Item(17, 0).Value = New FormTag(FormMain.TagId, CType(m_alItems.Item(TagIndex), CTagItems))
+                FormMain.dgControl.Item(FormMain.TAG_COL_NO, 0).Value = New FormTag(FormMain.TagId, CType(m_alItems.Item(TagIndex), CTagItems))
                 ' TagId is reset to 0 before the loop, so notes get ids 0 to n-1 in file order.
                 FormMain.TagId += 1
-                FormMain.dgControl.Item(17, 0).Value.SetDefaultProperty(m_alItems.Item(TagIndex))
+                FormMain.dgControl.Item(FormMain.TAG_COL_NO, 0).Value.SetDefaultProperty(m_alItems.Item(TagIndex))
 
                 '付箋データの表示
-                If Not FormMain.dgControl.Item(17, 0).Value.TagItems.RemoveFlag Then
+                If Not FormMain.dgControl.Item(FormMain.TAG_COL_NO, 0).Value.TagItems.RemoveFlag Then
                     '削除フラグが立ってなければ表示
-                    FormMain.dgControl.Item(17, 0).Value.Show()
+                    FormMain.dgControl.Item(FormMain.TAG_COL_NO, 0).Value.Show()
                 Else
                     '削除フラグが立ってれば非表示
                     FormMain.HideTagCount += 1
                     ' Only hidden notes are put in AlOrders here, each at the front.
-                    FormMain.AlOrders.Insert(0, FormMain.dgControl.Item(17, 0).Value)
+                    FormMain.AlOrders.Insert(0, FormMain.dgControl.Item(FormMain.TAG_COL_NO, 0).Value)
                 End If
 
-                FormMain.UpdateItems(CType(FormMain.dgControl.Item(17, 0).Value, FormTag))
+                FormMain.UpdateItems(CType(FormMain.dgControl.Item(FormMain.TAG_COL_NO, 0).Value, FormTag))
             Next
 
             ' Clearing stops a later call from adding these notes a second time.

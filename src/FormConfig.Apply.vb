@@ -31,8 +31,8 @@ Partial Public Class FormConfig
         For iLc As Integer = 0 To FormMain.dgControl.Rows.Count - 1
             ' Column 17 holds an object whose members are called late bound; an empty cell there
             ' would throw.
-            FormMain.dgControl(17, iLc).Value.SetConfigProperty()
-            FormMain.dgControl(17, iLc).Value.ShowFinalDays()
+            FormMain.dgControl(FormMain.TAG_COL_NO, iLc).Value.SetConfigProperty()
+            FormMain.dgControl(FormMain.TAG_COL_NO, iLc).Value.ShowFinalDays()
         Next
 
         ' スタートアップの設定

@@ -142,7 +142,7 @@ Partial Public Class FormMain
             ' GridViewコントロールに１行分データを追加
             currRowIndex = dgControl.Rows.Add()
             ' 付箋クラス生成処理
-            dgControl.Item(17, currRowIndex).Value = New FormTag(m_tagId, m_tagItems)
+            dgControl.Item(TAG_COL_NO, currRowIndex).Value = New FormTag(m_tagId, m_tagItems)
             ' The id is advanced only after the note object is built, so each constructed note
             ' gets its own id.
             m_tagId += 1
@@ -150,15 +150,15 @@ Partial Public Class FormMain
             ' 新規の付箋が呼ばれた数をカウント
             newCount += 1
             ' 現在のインスタンスを取得
-            currItem = dgControl.Item(17, currRowIndex).Value
+            currItem = dgControl.Item(TAG_COL_NO, currRowIndex).Value
             ' 初期値を設定
             currItem.SetDefaultProperty(m_tagItems)
             ' 枚数表示
             tsslTagCount.Text = GetTagCountText()
             ' 付箋紙を表示
-            UpdateItems(dgControl.Item(17, currRowIndex).Value)
+            UpdateItems(dgControl.Item(TAG_COL_NO, currRowIndex).Value)
             ' Column 17 holds the FormTag itself, and callers cast the returned Object to FormTag.
-            Return dgControl.Item(17, currRowIndex).Value
+            Return dgControl.Item(TAG_COL_NO, currRowIndex).Value
         Catch ex As Exception
             ' Any failure after the limit check is reported and ends as Nothing, the same result
             ' the caller gets for the limit.
@@ -243,10 +243,10 @@ Partial Public Class FormMain
         If e.RowIndex < 0 Or dgControl.Rows.Count = 0 Or dgControl.Rows.Count <= e.RowIndex Then
             Exit Sub
         End If
-        If e.ColumnIndex = 0 Then
+        If e.ColumnIndex = REMOVE_COL_NO Then
             'チェックボックスのクリックイベント
             ReverseRemoveFlag()
-        ElseIf e.ColumnIndex = 1 Then
+        ElseIf e.ColumnIndex = UNREAD_COL_NO Then
             '赤丸バツボタンのクリックイベント
             UpdateUnreadFlag()
         End If
@@ -670,7 +670,7 @@ Partial Public Class FormMain
             ' With no usable file, or with the option off, every existing note drops its image.
             ' Column 17 is called late-bound here.
             For i As Integer = 0 To dgControl.Rows.Count - 1
-                dgControl(17, i).Value.SetImageNothing()
+                dgControl(TAG_COL_NO, i).Value.SetImageNothing()
             Next
             FormConfig.pbBackground.BackgroundImage = Nothing
 

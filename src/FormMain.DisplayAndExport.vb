@@ -96,8 +96,8 @@ Partial Public Class FormMain
         Try
             For indexOrders = 0 To alCopyOrders.Count - 1
                 indexGrid = IndexOf(CType(alCopyOrders(indexOrders), FormTag))
-                If dgControl(0, indexGrid).EditedFormattedValue = False Then
-                    fwTagObject = CType(dgControl(17, indexGrid).Value, FormTag)
+                If dgControl(REMOVE_COL_NO, indexGrid).EditedFormattedValue = False Then
+                    fwTagObject = CType(dgControl(TAG_COL_NO, indexGrid).Value, FormTag)
                     fwTagObject.Visible = True
                     ' Each note is made TopMost, raised, and released again, so it lands above
                     ' other windows without staying always-on-top. Notes raised later in the order
@@ -121,7 +121,7 @@ Partial Public Class FormMain
         Dim indexGrid As Integer
 
         For indexGrid = 0 To dgControl.Rows.Count - 1
-            dgControl(17, indexGrid).Value.Visible = False
+            dgControl(TAG_COL_NO, indexGrid).Value.Visible = False
         Next
     End Sub
 
@@ -233,7 +233,7 @@ Partial Public Class FormMain
         For nGridColIndex = 0 To nGridColNums - 1
             outputText = CType(rowGrid.Cells(nGridColIndex).Value, String)
 
-            If nGridColIndex = 0 Then
+            If nGridColIndex = REMOVE_COL_NO Then
                 '// 以下は半角整数に置換
                 '//  Falseの場合、チェックは外れているとし、半角の０
                 '//  Trueの場合、チェックは入っているとし、半角の１
@@ -242,7 +242,7 @@ Partial Public Class FormMain
                 Else
                     outputText = "1"
                 End If
-            ElseIf nGridColIndex = 15 Then
+            ElseIf nGridColIndex = COLOR_COL_NO Then
                 clrColor = rowGrid.Cells(nGridColIndex).Style.ForeColor
 
                 '// 以下は16進数のカラーコード（RGB）に変換
@@ -399,7 +399,7 @@ Partial Public Class FormMain
         Dim indexGrid As Integer
 
         For indexGrid = 0 To dgControl.Rows.Count - 1
-            PullbackForm(CType(dgControl(17, indexGrid).Value, Form))
+            PullbackForm(CType(dgControl(TAG_COL_NO, indexGrid).Value, Form))
         Next
     End Sub
 
@@ -414,7 +414,7 @@ Partial Public Class FormMain
         Dim indexGrid As Integer
 
         For indexGrid = 0 To dgControl.Rows.Count - 1
-            dgControl(17, indexGrid).Value.SetSimpleMode()
+            dgControl(TAG_COL_NO, indexGrid).Value.SetSimpleMode()
         Next
     End Sub
 
@@ -425,7 +425,7 @@ Partial Public Class FormMain
         Dim indexGrid As Integer
 
         For indexGrid = 0 To dgControl.Rows.Count - 1
-            dgControl(17, indexGrid).Value.SetDetailMode()
+            dgControl(TAG_COL_NO, indexGrid).Value.SetDetailMode()
         Next
     End Sub
 
@@ -444,8 +444,8 @@ Partial Public Class FormMain
                 cellIndex = dgControl.CurrentCell.ColumnIndex
 
                 ' Columns 0 and 1 are check boxes, where Space already toggles the cell itself.
-                If cellIndex = 0 Then Exit Select
-                If cellIndex = 1 Then Exit Select
+                If cellIndex = REMOVE_COL_NO Then Exit Select
+                If cellIndex = UNREAD_COL_NO Then Exit Select
 
                 ReverseRemoveFlag()
 
@@ -470,12 +470,12 @@ Partial Public Class FormMain
 
         '// 複数選択時も考慮
         For Each dgRow In dgControl.SelectedRows
-            dgCell = CType(dgRow.Cells(0), DataGridViewCheckBoxCell)
+            dgCell = CType(dgRow.Cells(REMOVE_COL_NO), DataGridViewCheckBoxCell)
 
-            If dgRow.Cells(17).Value.TagItems.RemoveFlag = True Then
-                dgRow.Cells(17).Value.Visible = True
-                dgRow.Cells(17).Value.TagItems.RemoveDate = DateTime.MinValue
-                dgRow.Cells(17).Value.TagItems.RemoveFlag = False
+            If dgRow.Cells(TAG_COL_NO).Value.TagItems.RemoveFlag = True Then
+                dgRow.Cells(TAG_COL_NO).Value.Visible = True
+                dgRow.Cells(TAG_COL_NO).Value.TagItems.RemoveDate = DateTime.MinValue
+                dgRow.Cells(TAG_COL_NO).Value.TagItems.RemoveFlag = False
 
                 dgCell.EditingCellFormattedValue = False
                 dgCell.Value = False
@@ -485,22 +485,22 @@ Partial Public Class FormMain
                 ' drifts from the grid.
                 m_hideTagCount -= 1
             Else
-                dgRow.Cells(17).Value.Visible = False
-                dgRow.Cells(17).Value.TagItems.RemoveDate = Now()
-                dgRow.Cells(17).Value.TagItems.RemoveFlag = True
+                dgRow.Cells(TAG_COL_NO).Value.Visible = False
+                dgRow.Cells(TAG_COL_NO).Value.TagItems.RemoveDate = Now()
+                dgRow.Cells(TAG_COL_NO).Value.TagItems.RemoveFlag = True
 
                 dgCell.EditingCellFormattedValue = True
                 dgCell.Value = True
                 dgCell.EditingCellValueChanged = True
 
                 '// 変更情報は再計算
-                m_alOrders.Remove(dgRow.Cells(17).Value)
-                m_alOrders.Insert(0, dgRow.Cells(17).Value)
+                m_alOrders.Remove(dgRow.Cells(TAG_COL_NO).Value)
+                m_alOrders.Insert(0, dgRow.Cells(TAG_COL_NO).Value)
 
                 m_hideTagCount += 1
             End If
 
-            dgControl.UpdateCellValue(0, dgCell.RowIndex)
+            dgControl.UpdateCellValue(REMOVE_COL_NO, dgCell.RowIndex)
         Next
 
         tsslTagCount.Text = GetTagCountText()
@@ -531,17 +531,17 @@ Partial Public Class FormMain
 
         '// 複数選択時も考慮
         For Each dgRow In dgControl.SelectedRows
-            dgCell = CType(dgRow.Cells(1), DataGridViewCheckBoxCell)
+            dgCell = CType(dgRow.Cells(UNREAD_COL_NO), DataGridViewCheckBoxCell)
 
             ' The new value is taken from the note's own UnreadFlag, not from the cell, so the
             ' cell is resynced to the note.
-            dgCell.Value = Not dgRow.Cells(17).Value.TagItems.UnreadFlag
+            dgCell.Value = Not dgRow.Cells(TAG_COL_NO).Value.TagItems.UnreadFlag
             '// 情報を更新
-            dgRow.Cells(17).Value.SetUnreadFlag(dgCell.Value)
+            dgRow.Cells(TAG_COL_NO).Value.SetUnreadFlag(dgCell.Value)
             dgCell.EditingCellFormattedValue = dgCell.Value
             dgCell.EditingCellValueChanged = True
 
-            dgControl.UpdateCellValue(1, dgCell.RowIndex)
+            dgControl.UpdateCellValue(UNREAD_COL_NO, dgCell.RowIndex)
         Next
 
         '// フォームが表示された状態を壊さないように
@@ -561,7 +561,7 @@ Partial Public Class FormMain
         Dim indexGrid As Integer
 
         For indexGrid = 0 To dgControl.Rows.Count - 1
-            dgControl(17, indexGrid).Value.SetSimpleMode()
+            dgControl(TAG_COL_NO, indexGrid).Value.SetSimpleMode()
         Next
     End Sub
 
@@ -572,7 +572,7 @@ Partial Public Class FormMain
         Dim indexGrid As Integer
 
         For indexGrid = 0 To dgControl.Rows.Count - 1
-            dgControl(17, indexGrid).Value.SetDetailMode()
+            dgControl(TAG_COL_NO, indexGrid).Value.SetDetailMode()
         Next
     End Sub
 
@@ -647,11 +647,11 @@ Partial Public Class FormMain
             e.SortResult = String.Compare(e.CellValue1.ToString, e.CellValue2.ToString)
         End If
 
-        If e.SortResult = 0 AndAlso e.Column.Index <> 17 Then
+        If e.SortResult = 0 AndAlso e.Column.Index <> TAG_COL_NO Then
             '// 値が等しい場合は作成日時にて比較
             Dim tsCreateTimeDiff As TimeSpan = _
-                CType(dgControl.Rows(e.RowIndex1).Cells(17).Value.TagItems.CreateDate.Subtract _
-                (dgControl.Rows(e.RowIndex2).Cells(17).Value.TagItems.CreateDate), System.TimeSpan)
+                CType(dgControl.Rows(e.RowIndex1).Cells(TAG_COL_NO).Value.TagItems.CreateDate.Subtract _
+                (dgControl.Rows(e.RowIndex2).Cells(TAG_COL_NO).Value.TagItems.CreateDate), System.TimeSpan)
 
             '// Timespan型を直接整数化する見込みがなさそうなので秒単位で比較
             e.SortResult = CType(tsCreateTimeDiff.TotalSeconds, Integer)
@@ -659,8 +659,8 @@ Partial Public Class FormMain
 
         If e.SortResult = 0 Then
             e.SortResult = _
-                dgControl.Rows(e.RowIndex1).Cells(17).Value.TagItems.TagID - _
-                dgControl.Rows(e.RowIndex2).Cells(17).Value.TagItems.TagID
+                dgControl.Rows(e.RowIndex1).Cells(TAG_COL_NO).Value.TagItems.TagID - _
+                dgControl.Rows(e.RowIndex2).Cells(TAG_COL_NO).Value.TagItems.TagID
         End If
 
         '// 並べ替え完了

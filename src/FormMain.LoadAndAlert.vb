@@ -109,8 +109,8 @@ Partial Public Class FormMain
             CType(tsmiHelp.DropDown, ToolStripDropDownMenu).ShowImageMargin = False
 
             ' Each header text has a line break in it.
-            Me.dgControl.Columns(9).HeaderText = "期限お知らせ" & ControlChars.NewLine & "メールの送信"
-            Me.dgControl.Columns(16).HeaderText = "ＰＤＣＡマップへ" & ControlChars.NewLine & "の送信"
+            Me.dgControl.Columns(SEND_COL_NO).HeaderText = "期限お知らせ" & ControlChars.NewLine & "メールの送信"
+            Me.dgControl.Columns(POST_COL_NO).HeaderText = "ＰＤＣＡマップへ" & ControlChars.NewLine & "の送信"
             Me.InitMailThread()
 
             If m_formVisible Then
@@ -272,12 +272,12 @@ Partial Public Class FormMain
         Dim row As DataGridViewRow
         For i = 0 To dgControl.Rows.Count - 1
             row = dgControl.Rows(i)
-            ' Column index WM_QUERYENDSESSION (&H11, i.e. 17) holds the tag object itself. Its
-            ' members are late-bound here and in the other handlers.
-            span = row.Cells(Me.WM_QUERYENDSESSION).Value.GetDateSpan(Today)
+            ' Column TAG_COL_NO holds the tag object itself. Its members are late-bound here and in
+            ' the other handlers.
+            span = row.Cells(TAG_COL_NO).Value.GetDateSpan(Today)
             '０以上この日数未満の差異のあること
-            If span.Days <= m_alertMailDay And 0 <= row.Cells(Me.WM_QUERYENDSESSION).Value.GetFinalDays Then
-                alertTags.Add(row.Cells(Me.WM_QUERYENDSESSION).Value)
+            If span.Days <= m_alertMailDay And 0 <= row.Cells(TAG_COL_NO).Value.GetFinalDays Then
+                alertTags.Add(row.Cells(TAG_COL_NO).Value)
             End If
         Next
         GetAlertTags = alertTags
@@ -349,7 +349,7 @@ Partial Public Class FormMain
                 For Each tag As Object In alertTags
                     i = FormAlert.dgControl.Rows.Add
                     Me.UpdateRow(FormAlert.dgControl, FormAlert.dgControl.Rows(i), tag)
-                    FormAlert.dgControl(Me.WM_QUERYENDSESSION, i).Value = tag
+                    FormAlert.dgControl(TAG_COL_NO, i).Value = tag
                 Next
                 ' The tray icon stays hidden while the modal alert list is open.
                 niTask.Visible = False
@@ -385,11 +385,11 @@ Partial Public Class FormMain
         End If
 
         '論理削除状態の場合は処理をしない
-        If dgControl(0, intX).EditedFormattedValue = True Then Exit Sub
+        If dgControl(REMOVE_COL_NO, intX).EditedFormattedValue = True Then Exit Sub
 
         ' タグアクティブ化
-        dgControl(WM_QUERYENDSESSION, intX).Value.Visible = True
-        dgControl(WM_QUERYENDSESSION, intX).Value.BringToFront()
+        dgControl(TAG_COL_NO, intX).Value.Visible = True
+        dgControl(TAG_COL_NO, intX).Value.BringToFront()
 
 
     End Sub
@@ -400,12 +400,12 @@ Partial Public Class FormMain
         Dim rowid As Integer = dgControl.CurrentCell.RowIndex
 
         '論理削除状態の場合は処理をしない
-        If dgControl(0, rowid).EditedFormattedValue = True Then Exit Sub
+        If dgControl(REMOVE_COL_NO, rowid).EditedFormattedValue = True Then Exit Sub
 
         ' 行数検査
         If dgControl.Rows.Count = 0 Or dgControl.Rows.Count <= rowid Then Exit Sub
 
-        dgControl(WM_QUERYENDSESSION, rowid).Value.BringToFront()
+        dgControl(TAG_COL_NO, rowid).Value.BringToFront()
 
     End Sub
 
@@ -414,12 +414,12 @@ Partial Public Class FormMain
         Dim rowid As Integer = dgControl.CurrentCell.RowIndex
 
         '論理削除状態の場合は処理をしない
-        If dgControl(0, rowid).EditedFormattedValue = True Then Exit Sub
+        If dgControl(REMOVE_COL_NO, rowid).EditedFormattedValue = True Then Exit Sub
 
         ' 行数検査
         If dgControl.Rows.Count = 0 Or dgControl.Rows.Count <= rowid Then Exit Sub
 
-        dgControl(WM_QUERYENDSESSION, rowid).Value.SendToBack()
+        dgControl(TAG_COL_NO, rowid).Value.SendToBack()
 
     End Sub
 
@@ -443,8 +443,8 @@ Partial Public Class FormMain
             ' The key is priority (D2), then BASE_FINAL_DAYS minus GetFinalDays (D6), then the row
             ' index (D4). Ordinal string order matches numeric order only while each field fits
             ' its width: offset 0..999999 and fewer than 10000 rows.
-            Dim tag As String = String.Concat(New String() {CInt(dgControl(Me.WM_QUERYENDSESSION, i).Value.TagItems.PriorityValue).ToString("D2"), _
-            "_", CInt(BASE_FINAL_DAYS - dgControl(Me.WM_QUERYENDSESSION, i).Value.GetFinalDays()).ToString("D6"), "_", _
+            Dim tag As String = String.Concat(New String() {CInt(dgControl(TAG_COL_NO, i).Value.TagItems.PriorityValue).ToString("D2"), _
+            "_", CInt(BASE_FINAL_DAYS - dgControl(TAG_COL_NO, i).Value.GetFinalDays()).ToString("D6"), "_", _
             i.ToString("D4")})
             tagRows.Add(tag)
         Next
@@ -455,7 +455,7 @@ Partial Public Class FormMain
             rowNo = Integer.Parse(tagRows.Item(i).Substring(10))
             ' Tags are raised in ascending key order, so the tag with the largest key is raised
             ' last and ends on top.
-            dgControl(Me.WM_QUERYENDSESSION, rowNo).Value.BringToFront()
+            dgControl(TAG_COL_NO, rowNo).Value.BringToFront()
         Next
         ' The main form goes above all the tags once they have been reordered.
         Me.BringToFront()
@@ -472,15 +472,15 @@ Partial Public Class FormMain
         For i As Integer = 0 To dgControl.Rows.Count - 1
             ' This uses the same fields as the priority sort with the first two swapped. The
             ' prefix is still 10 characters, so Substring(10) below still finds the row index.
-            Dim tag As String = String.Concat(New String() {CInt(BASE_FINAL_DAYS - dgControl(Me.WM_QUERYENDSESSION, i).Value.GetFinalDays()).ToString("D6"), _
-            "_", CInt(dgControl(Me.WM_QUERYENDSESSION, i).Value.TagItems.PriorityValue).ToString("D2"), "_", _
+            Dim tag As String = String.Concat(New String() {CInt(BASE_FINAL_DAYS - dgControl(TAG_COL_NO, i).Value.GetFinalDays()).ToString("D6"), _
+            "_", CInt(dgControl(TAG_COL_NO, i).Value.TagItems.PriorityValue).ToString("D2"), "_", _
             i.ToString("D4")})
             tagRows.Add(tag)
         Next
         tagRows.Sort()
         For i As Integer = 0 To tagRows.Count - 1
             rowNo = Integer.Parse(tagRows.Item(i).Substring(10))
-            dgControl(Me.WM_QUERYENDSESSION, rowNo).Value.BringToFront()
+            dgControl(TAG_COL_NO, rowNo).Value.BringToFront()
         Next
         Me.BringToFront()
         Cursor.Current = alerting

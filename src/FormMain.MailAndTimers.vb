@@ -44,13 +44,13 @@ Partial Public Class FormMain
         For i = orders - 1 To 0 Step -1
             ' Column 17 holds the FormTag of each row. The loop treats RemoveFlag as the mark of a
             ' hidden note, which is why the hidden count is zeroed afterwards.
-            If Me.dgControl(17, i).Value.TagItems.RemoveFlag = True Then
+            If Me.dgControl(TAG_COL_NO, i).Value.TagItems.RemoveFlag = True Then
                 ' The note is dropped from m_alOrders before it is closed and disposed, so nothing
                 ' is left pointing at a disposed form.
-                Me.m_alOrders.Remove(Me.dgControl(17, i).Value)
-                Me.dgControl(17, i).Value.Close()
-                Me.dgControl(17, i).Value.Dispose()
-                Me.dgControl(17, i).Value = Nothing
+                Me.m_alOrders.Remove(Me.dgControl(TAG_COL_NO, i).Value)
+                Me.dgControl(TAG_COL_NO, i).Value.Close()
+                Me.dgControl(TAG_COL_NO, i).Value.Dispose()
+                Me.dgControl(TAG_COL_NO, i).Value = Nothing
                 Me.dgControl.Rows.RemoveAt(i)
             End If
         Next
@@ -67,13 +67,13 @@ Partial Public Class FormMain
         Dim qi As FormTag, i As Integer
         ' Any column width change marks the layout as modified, not just the file path column.
         Me.m_pwkModifyFlag = True
-        If e.Column Is sender.Columns(14) Then
+        If e.Column Is sender.Columns(FILEPATH_COL_NO) Then
             For i = 0 To Me.TagCount - 1
-                qi = sender(17, i).Value
-                sender(14, i).Value = _
+                qi = sender(TAG_COL_NO, i).Value
+                sender(FILEPATH_COL_NO, i).Value = _
                         MinimizeFilePath(qi.TagItems.FilePathText, _
-                        sender, sender.Columns(14).Width - _
-                        sender.Columns(14).DividerWidth - 10)
+                        sender, sender.Columns(FILEPATH_COL_NO).Width - _
+                        sender.Columns(FILEPATH_COL_NO).DividerWidth - 10)
             Next
         End If
     End Sub
@@ -83,8 +83,8 @@ Partial Public Class FormMain
         'セルのダブルクリックでファイルを開く
         Dim qi As FormTag
         ' A negative RowIndex is the header row.
-        If e.RowIndex < 0 Or e.ColumnIndex <> 14 Then Exit Sub
-        qi = sender(17, e.RowIndex).Value
+        If e.RowIndex < 0 Or e.ColumnIndex <> FILEPATH_COL_NO Then Exit Sub
+        qi = sender(TAG_COL_NO, e.RowIndex).Value
         Me.ExecuteProcess(qi.TagItems.FilePathText)
     End Sub
 
@@ -214,7 +214,7 @@ Partial Public Class FormMain
         '残り日数の更新
         Dim i As Integer
         For i = 0 To Me.dgControl.Rows.Count - 1
-            Me.dgControl(17, i).Value.ShowFinalDays()
+            Me.dgControl(TAG_COL_NO, i).Value.ShowFinalDays()
         Next
 
         ' After the first tick, which used m_alertFirstTime, the regular interval applies from

@@ -727,7 +727,7 @@ Partial Public Class FormMain
         For i = 0 To dgControl.Rows.Count - 1
             ' Column 17 holds the FormTag object itself, which UpdateRow writes, so rows are
             ' matched by object equality, not by any displayed text.
-            If dgControl(17, i).Value.Equals(frmTag) Then
+            If dgControl(TAG_COL_NO, i).Value.Equals(frmTag) Then
                 ' インデックスが見つかった場合
                 flgFind = True
                 Exit For
@@ -771,65 +771,62 @@ Partial Public Class FormMain
                          ByRef frmTag As FormTag)
 
         ' 表示されている場合
-        If grid.Columns(0).Visible Then
+        If grid.Columns(REMOVE_COL_NO).Visible Then
             ' 対象行を選択状態にする
-            grid.CurrentCell = gridRow.Cells(0)
+            grid.CurrentCell = gridRow.Cells(REMOVE_COL_NO)
         End If
 
         ' 行に値を適用する
-        gridRow.Cells(0).Value = frmTag.TagItems.RemoveFlag
-        ' Cell indices are positional: 0 remove, 1 unread, 2 title, 3 priority, 4 stage, 5 final
-        ' days, 6 create, 7 start, 8 goal, 9 send, 10 to 13 Plan/Do/Check/Act, 14 file path, 15
-        ' colour, 16 post, 17 the FormTag. Changing the column order means updating every index
-        ' here, in IndexOf, RemoveItem and RemoveTagsProcess.
-        gridRow.Cells(1).Value = frmTag.TagItems.UnreadFlag
-        gridRow.Cells(2).Value = frmTag.TagItems.ThemaText
-        gridRow.Cells(6).Value = GetDateStr(frmTag.TagItems.CreateDate)
-        gridRow.Cells(4).Value = frmTag.GetNowStage()
-        gridRow.Cells(3).Value = frmTag.TagItems.PriorityValue
-        gridRow.Cells(7).Value = GetDateStr(frmTag.TagItems.StartDate)
-        gridRow.Cells(8).Value = GetDateStr(frmTag.TagItems.GoalDate)
-        gridRow.Cells(5).Value = frmTag.GetFinalDays()
+        gridRow.Cells(REMOVE_COL_NO).Value = frmTag.TagItems.RemoveFlag
+        ' Each cell is found by its _COL_NO constant, so the column order is set in one place.
+        gridRow.Cells(UNREAD_COL_NO).Value = frmTag.TagItems.UnreadFlag
+        gridRow.Cells(THEMA_COL_NO).Value = frmTag.TagItems.ThemaText
+        gridRow.Cells(CREATE_COL_NO).Value = GetDateStr(frmTag.TagItems.CreateDate)
+        gridRow.Cells(STAGE_COL_NO).Value = frmTag.GetNowStage()
+        gridRow.Cells(PRIORITY_COL_NO).Value = frmTag.TagItems.PriorityValue
+        gridRow.Cells(START_COL_NO).Value = GetDateStr(frmTag.TagItems.StartDate)
+        gridRow.Cells(GOAL_COL_NO).Value = GetDateStr(frmTag.TagItems.GoalDate)
+        gridRow.Cells(FINAL_COL_NO).Value = frmTag.GetFinalDays()
         If frmTag.TagItems.AlertMailFlag = True Then
-            gridRow.Cells(9).Value = TAG_POST_YES
+            gridRow.Cells(SEND_COL_NO).Value = TAG_POST_YES
         Else
-            gridRow.Cells(9).Value = TAG_POST_NO
+            gridRow.Cells(SEND_COL_NO).Value = TAG_POST_NO
         End If
 
-        gridRow.Cells(10).Value = frmTag.TagItems.PlanText
-        gridRow.Cells(11).Value = frmTag.TagItems.DoText
-        gridRow.Cells(12).Value = frmTag.TagItems.CheckText
-        gridRow.Cells(13).Value = frmTag.TagItems.ActText
+        gridRow.Cells(PLAN_COL_NO).Value = frmTag.TagItems.PlanText
+        gridRow.Cells(DO_COL_NO).Value = frmTag.TagItems.DoText
+        gridRow.Cells(CHECK_COL_NO).Value = frmTag.TagItems.CheckText
+        gridRow.Cells(ACT_COL_NO).Value = frmTag.TagItems.ActText
         ' The path is shortened to fit 10 pixels less than the column width as a margin. For a 200
         ' pixel column, the text must fit in 190.
-        gridRow.Cells(14).Value = MinimizeFilePath(frmTag.TagItems.FilePathText, _
+        gridRow.Cells(FILEPATH_COL_NO).Value = MinimizeFilePath(frmTag.TagItems.FilePathText, _
                                                   gridRow.DataGridView, _
-                                                  gridRow.DataGridView.Columns(14).Width - 10)
+                                                  gridRow.DataGridView.Columns(FILEPATH_COL_NO).Width - 10)
         ' ForeColor and SelectionForeColor both take the note colour, so the ■ glyph shows that
         ' colour whether or not the row is selected.
-        gridRow.Cells(15).Style.ForeColor = Color.FromArgb(frmTag.TagItems.BackColor)
-        gridRow.Cells(15).Style.SelectionForeColor = Color.FromArgb(frmTag.TagItems.BackColor)
+        gridRow.Cells(COLOR_COL_NO).Style.ForeColor = Color.FromArgb(frmTag.TagItems.BackColor)
+        gridRow.Cells(COLOR_COL_NO).Style.SelectionForeColor = Color.FromArgb(frmTag.TagItems.BackColor)
         ' Only R, G and B are written, and alpha is dropped. For example, R=255, G=128, B=0 gives
         ' "  ■  #FF8000".
-        gridRow.Cells(15).Value = "  ■  #" & _
+        gridRow.Cells(COLOR_COL_NO).Value = "  ■  #" & _
                                   Color.FromArgb(frmTag.TagItems.BackColor).R.ToString("X2") & _
                                   Color.FromArgb(frmTag.TagItems.BackColor).G.ToString("X2") & _
                                   Color.FromArgb(frmTag.TagItems.BackColor).B.ToString("X2")
         ' DateTime.MinValue means the note has never been posted, so the "no" marker is shown
         ' instead of a date.
         If frmTag.TagItems.PostDate = DateTime.MinValue Then
-            gridRow.Cells(16).Value = TAG_POST_NO
+            gridRow.Cells(POST_COL_NO).Value = TAG_POST_NO
         Else
-            gridRow.Cells(16).Value = GetDateStr(frmTag.TagItems.PostDate)
+            gridRow.Cells(POST_COL_NO).Value = GetDateStr(frmTag.TagItems.PostDate)
         End If
         ' This reference is what IndexOf, RemoveItem and RemoveTagsProcess read back, so every row
         ' must have it set.
-        gridRow.Cells(17).Value = frmTag
+        gridRow.Cells(TAG_COL_NO).Value = frmTag
 
         ' The checkbox cells are refreshed explicitly so the remove and unread columns redraw with
         ' the new values.
-        grid.UpdateCellValue(0, gridRow.Index)
-        grid.UpdateCellValue(1, gridRow.Index)
+        grid.UpdateCellValue(REMOVE_COL_NO, gridRow.Index)
+        grid.UpdateCellValue(UNREAD_COL_NO, gridRow.Index)
     End Sub
 
     ''' <summary>
@@ -838,11 +835,11 @@ Partial Public Class FormMain
     ''' <param name="index">インデックス</param>
     Public Sub RemoveItem(ByVal index As Integer)
         ' 付箋インスタンスを破棄する
-        dgControl(17, index).Value.Close()
+        dgControl(TAG_COL_NO, index).Value.Close()
         ' The note form is closed and disposed, then the cell reference is cleared, and only then
         ' is the row removed. The calls go through the cell's Object value by late binding.
-        dgControl(17, index).Value.Dispose()
-        dgControl(17, index).Value = Nothing
+        dgControl(TAG_COL_NO, index).Value.Dispose()
+        dgControl(TAG_COL_NO, index).Value = Nothing
         ' 行を消去する
         dgControl.Rows.RemoveAt(index)
     End Sub
@@ -883,20 +880,20 @@ Partial Public Class FormMain
             Dim chkCell As DataGridViewCheckBoxCell
             For Each row In dgControl.SelectedRows
                 ' 非表示の場合
-                If row.Cells(17).Value.TagItems.RemoveFlag = True Then
+                If row.Cells(TAG_COL_NO).Value.TagItems.RemoveFlag = True Then
                     ' 処理を継続する
                     Continue For
                 End If
 
                 ' 対象のセルを取得する
-                chkCell = CType(row.Cells(0), DataGridViewCheckBoxCell)
+                chkCell = CType(row.Cells(REMOVE_COL_NO), DataGridViewCheckBoxCell)
 
                 ' フォームを隠す
-                row.Cells(17).Value.Visible = False
+                row.Cells(TAG_COL_NO).Value.Visible = False
                 ' RemoveDate records when the note was hidden. Restoring resets it to
                 ' DATE_NOTHING_VAL.
-                row.Cells(17).Value.TagItems.RemoveDate = Now
-                row.Cells(17).Value.TagItems.RemoveFlag = True
+                row.Cells(TAG_COL_NO).Value.TagItems.RemoveDate = Now
+                row.Cells(TAG_COL_NO).Value.TagItems.RemoveFlag = True
 
                 ' 変更を適用する
                 chkCell.EditingCellFormattedValue = True
@@ -906,12 +903,12 @@ Partial Public Class FormMain
                 chkCell.EditingCellValueChanged = True
 
                 ' 付箋処理順を並び替える
-                m_alOrders.Remove(row.Cells(17).Value)
-                m_alOrders.Insert(0, row.Cells(17).Value)
+                m_alOrders.Remove(row.Cells(TAG_COL_NO).Value)
+                m_alOrders.Insert(0, row.Cells(TAG_COL_NO).Value)
                 ' 非表示付箋数を加算する
                 m_hideTagCount += 1
 
-                dgControl.UpdateCellValue(0, chkCell.RowIndex)
+                dgControl.UpdateCellValue(REMOVE_COL_NO, chkCell.RowIndex)
             Next
         Else
             ' 表示する場合
@@ -919,20 +916,20 @@ Partial Public Class FormMain
             Dim chkCell As DataGridViewCheckBoxCell
             For Each row In dgControl.SelectedRows
                 ' 表示中の場合
-                If row.Cells(17).Value.TagItems.RemoveFlag = False Then
+                If row.Cells(TAG_COL_NO).Value.TagItems.RemoveFlag = False Then
                     ' 処理を継続する
                     Continue For
                 End If
 
                 ' 対象のセルを取得する
-                chkCell = CType(row.Cells(0), DataGridViewCheckBoxCell)
+                chkCell = CType(row.Cells(REMOVE_COL_NO), DataGridViewCheckBoxCell)
 
                 ' フォームを表示する
-                row.Cells(17).Value.Visible = True
+                row.Cells(TAG_COL_NO).Value.Visible = True
                 ' Restoring leaves m_alOrders in its current order. Only hiding moves a note to
                 ' the front.
-                row.Cells(17).Value.TagItems.RemoveDate = DATE_NOTHING_VAL
-                row.Cells(17).Value.TagItems.RemoveFlag = False
+                row.Cells(TAG_COL_NO).Value.TagItems.RemoveDate = DATE_NOTHING_VAL
+                row.Cells(TAG_COL_NO).Value.TagItems.RemoveFlag = False
 
                 ' 変更を適用する
                 chkCell.EditingCellFormattedValue = False
@@ -942,7 +939,7 @@ Partial Public Class FormMain
                 ' 非表示付箋数を減算する
                 m_hideTagCount -= 1
 
-                dgControl.UpdateCellValue(0, chkCell.RowIndex)
+                dgControl.UpdateCellValue(REMOVE_COL_NO, chkCell.RowIndex)
             Next
         End If
 

@@ -12,13 +12,13 @@ Partial Public Class FormTag
         If m_tagItems.RemoveFlag = False Then
             Visible = False
             Dim dgCheck As DataGridViewCheckBoxCell
-            dgCheck = FormMain.dgControl.Item(0, FormMain.IndexOf(Me))
+            dgCheck = FormMain.dgControl.Item(FormMain.REMOVE_COL_NO, FormMain.IndexOf(Me))
             ' Both the editing value and the stored value are set, so the grid checkbox shows the
             ' new state even if the cell is in edit mode.
             dgCheck.EditingCellFormattedValue = True
             dgCheck.Value = True
             dgCheck.EditingCellValueChanged = True
-            FormMain.dgControl.UpdateCellValue(0, dgCheck.RowIndex)
+            FormMain.dgControl.UpdateCellValue(FormMain.REMOVE_COL_NO, dgCheck.RowIndex)
             m_tagItems.RemoveFlag = True
             ' Removing before inserting keeps each note in AlOrders once. Hidden notes go to the
             ' front, while Activated moves a note to the end.
@@ -41,11 +41,11 @@ Partial Public Class FormTag
         If m_tagItems.RemoveFlag = True Then
             Visible = True
             Dim dgCheck As DataGridViewCheckBoxCell
-            dgCheck = FormMain.dgControl.Item(0, FormMain.IndexOf(Me))
+            dgCheck = FormMain.dgControl.Item(FormMain.REMOVE_COL_NO, FormMain.IndexOf(Me))
             dgCheck.EditingCellFormattedValue = False
             dgCheck.Value = False
             dgCheck.EditingCellValueChanged = True
-            FormMain.dgControl.UpdateCellValue(0, dgCheck.RowIndex)
+            FormMain.dgControl.UpdateCellValue(FormMain.REMOVE_COL_NO, dgCheck.RowIndex)
             m_tagItems.RemoveFlag = False
             m_tagItems.RemoveDate = Nothing
             FormMain.HideTagCount -= 1
@@ -664,7 +664,7 @@ Partial Public Class FormTag
         For i As Integer = 0 To FormMain.dgControl.Rows.Count - 1
             ' Column 17 holds each note's form, called late-bound. Header, frame and image flags
             ' are global, so every note is refreshed, not just this one.
-            FormMain.dgControl.Item(17, i).Value.SetConfigProperty()
+            FormMain.dgControl.Item(FormMain.TAG_COL_NO, i).Value.SetConfigProperty()
         Next
         FormMain.PwkModifyFlag = True
         FormMain.SaveXmlFile(FormMain.ESaveMode.RetryCancel)
@@ -680,7 +680,7 @@ Partial Public Class FormTag
                 Handles miShowFrame.Click
         FormMain.FrameShowFlag = Not FormMain.FrameShowFlag
         For i As Integer = 0 To FormMain.dgControl.Rows.Count - 1
-            FormMain.dgControl.Item(17, i).Value.SetConfigProperty()
+            FormMain.dgControl.Item(FormMain.TAG_COL_NO, i).Value.SetConfigProperty()
         Next
         FormMain.PwkModifyFlag = True
         FormMain.SaveXmlFile(FormMain.ESaveMode.RetryCancel)
@@ -696,7 +696,7 @@ Partial Public Class FormTag
                 Handles miShowImage.Click
         FormMain.ImageShowFlag = Not FormMain.ImageShowFlag
         For i As Integer = 0 To FormMain.dgControl.Rows.Count - 1
-            FormMain.dgControl.Item(17, i).Value.SetConfigProperty()
+            FormMain.dgControl.Item(FormMain.TAG_COL_NO, i).Value.SetConfigProperty()
         Next
         FormMain.PwkModifyFlag = True
         FormMain.SaveXmlFile(FormMain.ESaveMode.RetryCancel)
