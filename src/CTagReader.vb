@@ -60,9 +60,9 @@ Public Class CTagReader
             xmlPosts = xmlRoot.GetElementsByTagName("Post")
             DataCount = xmlPosts.Count
             ' Only the first 200 Post elements are loaded. The rest are ignored after the notice.
-            If DataCount > 200 Then
-                DataCount = 200
-                MessageBox.Show("ファイル内に最大枚数 " + CStr(200) + " を超える付箋データが含まれています。" + CStr(200) + " 枚まで読込みます。", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            If DataCount > FormMain.TAG_COUNT_MAX Then
+                DataCount = FormMain.TAG_COUNT_MAX
+                MessageBox.Show("ファイル内に最大枚数 " + CStr(FormMain.TAG_COUNT_MAX) + " を超える付箋データが含まれています。" + CStr(FormMain.TAG_COUNT_MAX) + " 枚まで読込みます。", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
 
             'パスワード設定

@@ -113,10 +113,10 @@ Partial Public Class FormMain
         Dim currRowIndex As Integer
 
         ' 付箋の最大個数を超えていないかチェック
-        If dgControl.RowCount >= 200 Then
+        If dgControl.RowCount >= TAG_COUNT_MAX Then
             ' The limit counts every grid row, hidden notes included, and is checked before any
             ' state changes, so a refused call leaves the id and placement cursor untouched.
-            MessageBox.Show("付箋の最大枚数は非表示も含めて " & 200 & " 枚までです。", _
+            MessageBox.Show("付箋の最大枚数は非表示も含めて " & TAG_COUNT_MAX & " 枚までです。", _
                             Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Return Nothing
         End If
@@ -195,8 +195,8 @@ Partial Public Class FormMain
 
         ' This is a fixed size used only for the fit checks below. It does not read the configured
         ' TagWidth or TagHeight.
-        Dim newItemWidth As Integer = 330
-        Dim newItemHeight As Integer = 310
+        Dim newItemWidth As Integer = CTagItems.INIT_TAG_WIDTH
+        Dim newItemHeight As Integer = CTagItems.INIT_TAG_HEIGHT
 
         ' Each note is offset 20 pixels right and down from the previous one. With a working area
         ' of 0,0,1920x1040, notes go (0,0), (20,20), up to (720,720). The next one, at (740,740),

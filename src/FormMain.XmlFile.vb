@@ -209,14 +209,14 @@ Partial Public Class FormMain
                                        INIT_CUSTOM_COLOR6, _
                                        INIT_CUSTOM_COLOR7, _
                                        INIT_CUSTOM_COLOR8, _
-                                       16777215, _
-                                       16777215, _
-                                       16777215, _
-                                       16777215, _
-                                       16777215, _
-                                       16777215, _
-                                       16777215, _
-                                       16777215}
+                                       INIT_CUSTOM_COLOR9, _
+                                       INIT_CUSTOM_COLOR10, _
+                                       INIT_CUSTOM_COLOR11, _
+                                       INIT_CUSTOM_COLOR12, _
+                                       INIT_CUSTOM_COLOR13, _
+                                       INIT_CUSTOM_COLOR14, _
+                                       INIT_CUSTOM_COLOR15, _
+                                       INIT_CUSTOM_COLOR16}
         'タグ情報の初期化
         m_tagItems.InitTagMember()
         'デフォルトタグ情報の初期化
@@ -241,7 +241,7 @@ Partial Public Class FormMain
         m_frameShowFlag = True
         m_formSnapFlag = True
         ' The goal date defaults to 7 days.
-        m_goalSetDay = 7
+        m_goalSetDay = INIT_GOAL_SET_DAY
         m_smtpServer = ""
         m_smtpPort = INIT_SMTP_PORT
         m_smtpUseSSL = CStr(False)
@@ -253,9 +253,9 @@ Partial Public Class FormMain
         m_alertMailEnabled = False
         m_alertWindowEnabled = True
         ' An alert mail day of 0 is the reset value.
-        m_alertMailDay = 0
+        m_alertMailDay = INIT_ALERT_MAIL_DAY
         m_alertMailTime = INIT_ALERT_MAIL_TIME
-        m_alertFirstTime = 300000
+        m_alertFirstTime = INIT_ALERT_FIRST_TIME
         m_titleFormatEnabled = True
         m_titleFormatText = "【ＰＤＣＡデスクトップ付箋】"
         m_titleFormatNotice = INIT_TITLE_FORMAT_NOTICE
@@ -265,7 +265,7 @@ Partial Public Class FormMain
         m_pop3Passwd = ""
         m_pop3AutoCreate = False
         m_pop3Interval = INIT_POP3_INTERVAL
-        m_pop3FirstTime = 300000
+        m_pop3FirstTime = INIT_POP3_FIRSTTIME
         m_pop3SubjectCheck = True
         ' POP3 subject checking starts enabled, so only mail whose subject matches this text
         ' applies.

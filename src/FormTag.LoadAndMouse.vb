@@ -115,7 +115,7 @@ Partial Public Class FormTag
         ttMsgHint.SetToolTip(lblPostIcon, POST_TOOL_TIP)
         ttMsgHint.SetToolTip(lblHelpIcon, HELP_TOOL_TIP)
         '優先度の選択項目を設定
-        cbPriority.SelectedIndex = CByte(5 - m_tagItems.PriorityValue)
+        cbPriority.SelectedIndex = CByte(PRIORITY_MAX_VALUE - m_tagItems.PriorityValue)
 
         'Resizeしてもチラつかないためのコード
         Me.SetStyle(System.Windows.Forms.ControlStyles.UserPaint, True)
@@ -242,7 +242,7 @@ Partial Public Class FormTag
                 lblCover.Visible = True
                 ' A label without a Tag uses 8; any other Tag must convert to Byte.
                 If sender.Tag = Nothing Then
-                    m_tagNo = 8
+                    m_tagNo = OTHER_TAG_NO
                 Else
                     m_tagNo = CByte(sender.Tag)
                 End If

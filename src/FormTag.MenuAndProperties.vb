@@ -289,25 +289,25 @@ Partial Public Class FormTag
             ' m_tagNo numbering is 0 title, 1 to 4 P, D, C, A, 5 start date, 6 goal date and 7
             ' priority. The double-click handlers and cmMenu_Opening use the same numbers.
             Select Case m_tagNo
-                Case 0
+                Case THEMA_TAG_NO
                     'Thema
                     tbItem.Size = lblThema.Size
                     tbItem.Location = lblThema.Location
-                Case 1
+                Case PLAN_TAG_NO
                     'P
                     tbItem.Size = lblPlan.Size
                     ' The P, D, C and A labels sit inside a panel inside tpTag, so their offsets
                     ' are summed into tbItem's coordinates. The theme label needs no offset.
                     tbItem.Location = tpTag.Location + pnlPlan.Location + lblPlan.Location
-                Case 2
+                Case DO_TAG_NO
                     'D
                     tbItem.Size = lblDo.Size
                     tbItem.Location = tpTag.Location + pnlDo.Location + lblDo.Location
-                Case 3
+                Case CHECK_TAG_NO
                     'C
                     tbItem.Size = lblCheck.Size
                     tbItem.Location = tpTag.Location + pnlCheck.Location + lblCheck.Location
-                Case 4
+                Case ACT_TAG_NO
                     'A
                     tbItem.Size = lblAct.Size
                     tbItem.Location = tpTag.Location + pnlAct.Location + lblAct.Location
@@ -355,7 +355,7 @@ Partial Public Class FormTag
         m_keepText = lblPriority.Text
         m_editFlag = True
         ' Priority is field 7, as in cmMenu_Opening.
-        m_tagNo = 7
+        m_tagNo = PRIORITY_TAG_NO
     End Sub
 #End Region
 
@@ -380,7 +380,7 @@ Partial Public Class FormTag
         ' The text before editing uses the same GetDateStr format as the label.
         m_keepText = FormMain.GetDateStr(dtGoalDate.Value)
         m_editFlag = True
-        m_tagNo = 6
+        m_tagNo = GOAL_TAG_NO
     End Sub
 #End Region
 
@@ -404,7 +404,7 @@ Partial Public Class FormTag
         dtStartDate.BringToFront()
         m_keepText = FormMain.GetDateStr(dtStartDate.Value)
         m_editFlag = True
-        m_tagNo = 5
+        m_tagNo = START_TAG_NO
     End Sub
 #End Region
 #End Region
@@ -517,7 +517,7 @@ Partial Public Class FormTag
             ' The combo lists priorities in reverse order, so PriorityValue 5 selects item 0 and
             ' PriorityValue 1 selects item 4. A value that gives an index outside the list throws,
             ' the catch below reports it, and the remaining settings are skipped.
-            lblPriority.Text = CStr(cbPriority.Items(5 - items.PriorityValue))
+            lblPriority.Text = CStr(cbPriority.Items(PRIORITY_MAX_VALUE - items.PriorityValue))
             cbUnread.Checked = m_tagItems.UnreadFlag
 
             '位置とサイズの設定
@@ -615,24 +615,24 @@ Partial Public Class FormTag
         ' Controls with no Tag get 8, which no case names, so the edit item and its separator are
         ' hidden.
         If (control.Tag = Nothing) Then
-            control.Tag = CByte(8)
+            control.Tag = OTHER_TAG_NO
         End If
         Select Case CByte(control.Tag)
-            Case 0
+            Case THEMA_TAG_NO
                 miEdit.Text = "タイトルの編集(&E)"
-            Case 5
+            Case START_TAG_NO
                 miEdit.Text = "開始日の編集(&E)"
-            Case 1
+            Case PLAN_TAG_NO
                 miEdit.Text = "Ｐの編集(&E)"
-            Case 2
+            Case DO_TAG_NO
                 miEdit.Text = "Ｄの編集(&E)"
-            Case 3
+            Case CHECK_TAG_NO
                 miEdit.Text = "Ｃの編集(&E)"
-            Case 4
+            Case ACT_TAG_NO
                 miEdit.Text = "Ａの編集(&E)"
-            Case 6
+            Case GOAL_TAG_NO
                 miEdit.Text = "目標日の編集(&E)"
-            Case 7
+            Case PRIORITY_TAG_NO
                 miEdit.Text = "重要度の編集(&E)"
             Case Else
                 miEdit.Visible = False

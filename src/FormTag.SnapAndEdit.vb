@@ -9,19 +9,19 @@ Partial Public Class FormTag
     'マグネット用メンバー
 
     Private Sub GetDispSnapLeft(ByVal disp As Screen)
-        If Math.Abs(FrmLeft - disp.WorkingArea.Left) <= 5 Then
+        If Math.Abs(FrmLeft - disp.WorkingArea.Left) <= SNAP_FORM_PIXEL Then
             m_frmLeft = disp.WorkingArea.Left
             m_snapWidthFlag = True
-        ElseIf Math.Abs((FrmLeft + Me.Width) - disp.WorkingArea.Right) <= 5 Then
+        ElseIf Math.Abs((FrmLeft + Me.Width) - disp.WorkingArea.Right) <= SNAP_FORM_PIXEL Then
             m_frmLeft = disp.WorkingArea.Right - Me.Width
             m_snapWidthFlag = True
         End If
     End Sub
     Private Sub GetDispSnapTop(ByVal disp As Screen)
-        If Math.Abs(FrmTop - disp.WorkingArea.Top) <= 5 Then
+        If Math.Abs(FrmTop - disp.WorkingArea.Top) <= SNAP_FORM_PIXEL Then
             m_frmTop = disp.WorkingArea.Top
             m_snapHeightFlag = True
-        ElseIf Math.Abs((FrmTop + Me.Height) - disp.WorkingArea.Bottom) <= 5 Then
+        ElseIf Math.Abs((FrmTop + Me.Height) - disp.WorkingArea.Bottom) <= SNAP_FORM_PIXEL Then
             m_frmTop = disp.WorkingArea.Bottom - Me.Height
             m_snapHeightFlag = True
         End If
@@ -31,22 +31,22 @@ Partial Public Class FormTag
     ''' The 5-pixel tolerance is shared by every snap check.
     ''' </summary>
     Private Sub GetSnapLeft(ByVal index As Integer)
-        If Math.Abs(FrmLeft - FormMain.AlOrders(index).Right) <= 5 Then
+        If Math.Abs(FrmLeft - FormMain.AlOrders(index).Right) <= SNAP_FORM_PIXEL Then
             m_frmLeft = FormMain.AlOrders(index).Right
             m_justWidthFlag = True
             m_snapWidthFlag = True
-        ElseIf Math.Abs((FrmLeft + Me.Width) - FormMain.AlOrders(index).Left) <= 5 Then
+        ElseIf Math.Abs((FrmLeft + Me.Width) - FormMain.AlOrders(index).Left) <= SNAP_FORM_PIXEL Then
             m_frmLeft = FormMain.AlOrders(index).Left - Me.Width
             m_justWidthFlag = True
             m_snapWidthFlag = True
         End If
     End Sub
     Private Sub GetSnapTop(ByVal index As Integer)
-        If Math.Abs(FrmTop - FormMain.AlOrders(index).Bottom) <= 5 Then
+        If Math.Abs(FrmTop - FormMain.AlOrders(index).Bottom) <= SNAP_FORM_PIXEL Then
             m_frmTop = FormMain.AlOrders(index).Bottom
             m_justHeightFlag = True
             m_snapHeightFlag = True
-        ElseIf Math.Abs((FrmTop + Me.Height) - FormMain.AlOrders(index).Top) <= 5 Then
+        ElseIf Math.Abs((FrmTop + Me.Height) - FormMain.AlOrders(index).Top) <= SNAP_FORM_PIXEL Then
             m_frmTop = FormMain.AlOrders(index).Top - Me.Height
             m_justHeightFlag = True
             m_snapHeightFlag = True
@@ -57,19 +57,19 @@ Partial Public Class FormTag
     ''' set m_justWidthFlag.
     ''' </summary>
     Private Sub GetSnapLeft2(ByVal index As Integer)
-        If Math.Abs(FrmLeft - FormMain.AlOrders(index).Left) <= 5 Then
+        If Math.Abs(FrmLeft - FormMain.AlOrders(index).Left) <= SNAP_FORM_PIXEL Then
             m_frmLeft = FormMain.AlOrders(index).Left
             m_snapWidthFlag = True
-        ElseIf Math.Abs((FrmLeft + Me.Width) - FormMain.AlOrders(index).Right) <= 5 Then
+        ElseIf Math.Abs((FrmLeft + Me.Width) - FormMain.AlOrders(index).Right) <= SNAP_FORM_PIXEL Then
             m_frmLeft = FormMain.AlOrders(index).Right - Me.Width
             m_snapWidthFlag = True
         End If
     End Sub
     Private Sub GetSnapTop2(ByVal index As Integer)
-        If Math.Abs(FrmTop - FormMain.AlOrders(index).Top) <= 5 Then
+        If Math.Abs(FrmTop - FormMain.AlOrders(index).Top) <= SNAP_FORM_PIXEL Then
             m_frmTop = FormMain.AlOrders(index).Top
             m_snapHeightFlag = True
-        ElseIf Math.Abs((FrmTop + Me.Height) - FormMain.AlOrders(index).Bottom) <= 5 Then
+        ElseIf Math.Abs((FrmTop + Me.Height) - FormMain.AlOrders(index).Bottom) <= SNAP_FORM_PIXEL Then
             m_frmTop = FormMain.AlOrders(index).Bottom - Me.Height
             m_snapHeightFlag = True
         End If
@@ -79,19 +79,19 @@ Partial Public Class FormTag
     ''' gap on either axis returns False.
     ''' </summary>
     Private Function CheckDistanceForm(ByVal frmTag As FormTag) As Boolean
-        If FrmLeft + Me.Width + 5 < frmTag.Left Or frmTag.Right + 5 < FrmLeft Then
+        If FrmLeft + Me.Width + SNAP_FORM_PIXEL < frmTag.Left Or frmTag.Right + SNAP_FORM_PIXEL < FrmLeft Then
             Return False
         End If
-        If FrmTop + Me.Height + 5 < frmTag.Top Or frmTag.Bottom + 5 < FrmTop Then
+        If FrmTop + Me.Height + SNAP_FORM_PIXEL < frmTag.Top Or frmTag.Bottom + SNAP_FORM_PIXEL < FrmTop Then
             Return False
         End If
         Return True
     End Function
     Private Function CheckDistanceDisp(ByVal disp As Screen) As Boolean
-        If FrmLeft + Me.Width + 5 < disp.WorkingArea.Left Or disp.WorkingArea.Right + 5 < FrmLeft Then
+        If FrmLeft + Me.Width + SNAP_FORM_PIXEL < disp.WorkingArea.Left Or disp.WorkingArea.Right + SNAP_FORM_PIXEL < FrmLeft Then
             Return False
         End If
-        If FrmTop + Me.Height + 5 < disp.WorkingArea.Top Or disp.WorkingArea.Bottom + 5 < FrmTop Then
+        If FrmTop + Me.Height + SNAP_FORM_PIXEL < disp.WorkingArea.Top Or disp.WorkingArea.Bottom + SNAP_FORM_PIXEL < FrmTop Then
             Return False
         End If
         Return True
@@ -132,9 +132,9 @@ Partial Public Class FormTag
     ''' </summary>
     Public Function GetTagArea(ByVal e As System.Drawing.Point) As ETagArea
         Dim XY As Byte = 0
-        If e.X >= 0 And e.X <= 4 Then
+        If e.X >= 0 And e.X <= RESIZE_RESPONSE_WIDTH Then
             XY = XY + &H0
-        ElseIf e.X >= Me.Width - 4 And e.X <= Me.Width Then
+        ElseIf e.X >= Me.Width - RESIZE_RESPONSE_WIDTH And e.X <= Me.Width Then
             XY = XY + &H2
         Else
             XY = XY + &H1
@@ -144,9 +144,9 @@ Partial Public Class FormTag
         If m_tagItems.SimpleSizeFlag Then
             XY = XY + &H3
         Else
-            If e.Y >= 0 And e.Y <= 4 Then
+            If e.Y >= 0 And e.Y <= RESIZE_RESPONSE_WIDTH Then
                 XY = XY + &H0
-            ElseIf e.Y >= Me.Height - 4 And e.Y <= Me.Height Then
+            ElseIf e.Y >= Me.Height - RESIZE_RESPONSE_WIDTH And e.Y <= Me.Height Then
                 XY = XY + &H6
             Else
                 XY = XY + &H3
@@ -176,7 +176,7 @@ Partial Public Class FormTag
         Dim nowStageNo As ENowStage
         nowStageNo = GetNowStageNo()                        '次に書くべきステージが分かる(Defaultは想定外の場合MaxValue)
         '－－－未記入のタグだったらこれ以上進めない－－－
-        If CByte(nowStageNo) + 1 < m_tagNo And m_tagNo >= 1 And m_tagNo <= 4 Then
+        If CByte(nowStageNo) + 1 < m_tagNo And m_tagNo >= PLAN_TAG_NO And m_tagNo <= ACT_TAG_NO Then
             'メッセージボックスの表示
             Select Case nowStageNo
                 Case ENowStage.ThemaStage
@@ -194,9 +194,9 @@ Partial Public Class FormTag
         tbItem.ReadOnly = False
         tbItem.BorderStyle = BorderStyle.None
         tbItem.Multiline = True
-        tbItem.Font = New Font(CAPTION_FONT_NAME, 9, FontStyle.Regular)
+        tbItem.Font = New Font(CAPTION_FONT_NAME, CAPTION_FONT_SIZE, FontStyle.Regular)
         Select Case m_tagNo
-            Case 0 '－－－－－Thema－－－－－
+            Case THEMA_TAG_NO '－－－－－Thema－－－－－
                 tbItem.Font = New Font(m_tagItems.ThemaFontName, m_tagItems.ThemaFontSize, m_tagItems.ThemaFontStyle)
                 tbItem.Size = lblThema.Size
                 tbItem.Location = lblThema.Location
@@ -204,7 +204,7 @@ Partial Public Class FormTag
                 tbItem.Multiline = False
                 tbItem.Text = lblThema.Text
                 m_keepText = lblThema.Text
-            Case 1 '－－－－－Plan－－－－－
+            Case PLAN_TAG_NO '－－－－－Plan－－－－－
                 tbItem.Font = New Font(m_tagItems.PdcaFontName, m_tagItems.PdcaFontSize, m_tagItems.PdcaFontStyle)
                 tbItem.Size = New System.Drawing.Size(lblPlan.Size.Width, lblPlan.Size.Height - 1)
                 ' The label sits in a panel inside tpTag, so the offsets are summed to get form
@@ -212,37 +212,37 @@ Partial Public Class FormTag
                 tbItem.Location = New Point(tpTag.Location.X + pnlPlan.Location.X + lblPlan.Location.X, tpTag.Location.Y + pnlPlan.Location.Y + lblPlan.Location.Y + 1)
                 tbItem.Text = lblPlan.Text
                 m_keepText = lblPlan.Text
-            Case 2 '－－－－－Do－－－－－
+            Case DO_TAG_NO '－－－－－Do－－－－－
                 tbItem.Font = New Font(m_tagItems.PdcaFontName, m_tagItems.PdcaFontSize, m_tagItems.PdcaFontStyle)
                 tbItem.Size = New System.Drawing.Size(lblDo.Size.Width, lblDo.Size.Height - 1)
                 tbItem.Location = New Point(tpTag.Location.X + pnlDo.Location.X + lblDo.Location.X, tpTag.Location.Y + pnlDo.Location.Y + lblDo.Location.Y + 1)
                 tbItem.Text = lblDo.Text
                 m_keepText = lblDo.Text
-            Case 3 '－－－－－Check－－－－－
+            Case CHECK_TAG_NO '－－－－－Check－－－－－
                 tbItem.Font = New Font(m_tagItems.PdcaFontName, m_tagItems.PdcaFontSize, m_tagItems.PdcaFontStyle)
                 tbItem.Size = New System.Drawing.Size(lblCheck.Size.Width, lblCheck.Size.Height - 1)
                 tbItem.Location = New Point(tpTag.Location.X + pnlCheck.Location.X + lblCheck.Location.X, tpTag.Location.Y + pnlCheck.Location.Y + lblCheck.Location.Y + 1)
                 tbItem.Text = lblCheck.Text
                 m_keepText = lblCheck.Text
-            Case 4 '－－－－－Action－－－－－
+            Case ACT_TAG_NO '－－－－－Action－－－－－
                 tbItem.Font = New Font(m_tagItems.PdcaFontName, m_tagItems.PdcaFontSize, m_tagItems.PdcaFontStyle)
                 tbItem.Size = New System.Drawing.Size(lblAct.Size.Width, lblAct.Size.Height - 1)
                 tbItem.Location = New Point(tpTag.Location.X + pnlAct.Location.X + lblAct.Location.X, tpTag.Location.Y + pnlAct.Location.Y + lblAct.Location.Y + 1)
                 tbItem.Text = lblAct.Text
                 m_keepText = lblAct.Text
-            Case 5 '－－－－－開始日－－－－－
+            Case START_TAG_NO '－－－－－開始日－－－－－
                 tbItem.Enabled = False
                 tbItem.Visible = False
                 tbItem.ReadOnly = True
                 ' Date and priority edits use their own controls, so the text box is hidden and
                 ' the matching double-click handler takes over.
                 lblStartDate_MouseDoubleClick(sender, e)
-            Case 6 '－－－－－完了日－－－－－
+            Case GOAL_TAG_NO '－－－－－完了日－－－－－
                 tbItem.Enabled = False
                 tbItem.Visible = False
                 tbItem.ReadOnly = True
                 lblGoal_MouseDoubleClick(sender, e)
-            Case 7 '－－－－－Priority－－－－－
+            Case PRIORITY_TAG_NO '－－－－－Priority－－－－－
                 tbItem.Enabled = False
                 tbItem.Visible = False
                 tbItem.ReadOnly = True
@@ -290,19 +290,19 @@ Partial Public Class FormTag
         m_tagItems.StartDate = CDate(lblStartDate.Text)
         m_tagItems.GoalDate = CDate(lblGoal.Text)
         ' Index 0 maps to priority 5, index 4 to 1, so a higher value sits higher in the list.
-        m_tagItems.PriorityValue = 5 - cbPriority.SelectedIndex
+        m_tagItems.PriorityValue = PRIORITY_MAX_VALUE - cbPriority.SelectedIndex
 
         Dim nowDate As TimeSpan
         ' Editing the goal date never lets it fall before the start date. For example, start on
         ' the 10th and goal on the 8th gives -2 days, so the goal is reset to the 10th.
-        If m_tagNo = 6 Then
+        If m_tagNo = GOAL_TAG_NO Then
             nowDate = GetTodayDate(dtGoalDate.Value).Subtract(GetTodayDate(m_tagItems.StartDate))
             If nowDate.Days < 0 Then
                 dtGoalDate.Value = m_tagItems.StartDate
                 lblGoal.Text = FormMain.GetDateStr(m_tagItems.StartDate)
                 m_tagItems.GoalDate = m_tagItems.StartDate
             End If
-        ElseIf m_tagNo = 5 Then
+        ElseIf m_tagNo = START_TAG_NO Then
             nowDate = GetTodayDate(m_tagItems.GoalDate).Subtract(GetTodayDate(dtStartDate.Value))
             If nowDate.Days < 0 Then
                 dtStartDate.Value = m_tagItems.GoalDate
@@ -326,9 +326,9 @@ Partial Public Class FormTag
 
         newText = tbItem.Text.TrimEnd(trimChars)
         Select Case m_tagNo
-            Case 0      '－－－－－thema－－－－－
+            Case THEMA_TAG_NO      '－－－－－thema－－－－－
                 lblThema.Text = newText
-            Case 1      '－－－－－Plan－－－－－
+            Case PLAN_TAG_NO      '－－－－－Plan－－－－－
                 lblPlan.Text = newText
                 ' An empty theme is filled from the first non-blank Plan line, cut to 10
                 ' characters. For example, "Improve login flow" becomes "Improve lo".
@@ -338,23 +338,23 @@ Partial Public Class FormTag
                     If length >= 10 Then length = 10
                     lblThema.Text = firstLine.Substring(0, length)     '1行目をthemaにセット
                 End If
-            Case 2      '－－－－－Do－－－－－
+            Case DO_TAG_NO      '－－－－－Do－－－－－
                 lblDo.Text = newText
-            Case 3      '－－－－－Check－－－－－
+            Case CHECK_TAG_NO      '－－－－－Check－－－－－
                 lblCheck.Text = newText
-            Case 4      '－－－－－Action－－－－－
+            Case ACT_TAG_NO      '－－－－－Action－－－－－
                 lblAct.Text = newText
-            Case 5      '－－－－－start Date－－－－－
+            Case START_TAG_NO      '－－－－－start Date－－－－－
                 ' While the calendar drop-down is open the form deactivates. Returning early keeps
                 ' m_editFlag set, so the edit stays open until the picker closes.
                 If m_dropDownFlag Then Return retFlag
                 tbItem.Text = FormMain.GetDateStr(CDate(GetTodayDate(dtStartDate.Value)))
                 lblStartDate.Text = tbItem.Text
-            Case 6      '－－－－－goal date－－－－－
+            Case GOAL_TAG_NO      '－－－－－goal date－－－－－
                 If m_dropDownFlag Then Return retFlag
                 tbItem.Text = FormMain.GetDateStr(CDate(GetTodayDate(dtGoalDate.Value)))
                 lblGoal.Text = tbItem.Text
-            Case 7      '－－－－－ priority－－－－－
+            Case PRIORITY_TAG_NO      '－－－－－ priority－－－－－
                 ' This needs a selected item. A SelectedIndex of -1 would fail here.
                 tbItem.Text = CStr(cbPriority.Items(cbPriority.SelectedIndex))
                 lblPriority.Text = tbItem.Text
@@ -380,25 +380,25 @@ Partial Public Class FormTag
         'アイテムの中に変更点があったら更新アイテムの印を打つ（保存する時にのみ書き換えなので、bestTimeモードは無理）
         If m_keepText.TrimEnd(trimChars) <> tbItem.Text.TrimEnd(trimChars) Then
             Select Case m_tagNo
-                Case 0      '－－－－－thema－－－－－
+                Case THEMA_TAG_NO      '－－－－－thema－－－－－
                     m_tagItems.ThemaUpdate = Now
-                Case 1      '－－－－－Plan－－－－－
+                Case PLAN_TAG_NO      '－－－－－Plan－－－－－
                     m_tagItems.PlanUpdate = Now
-                Case 2      '－－－－－Do－－－－－
+                Case DO_TAG_NO      '－－－－－Do－－－－－
                     m_tagItems.DoUpdate = Now
-                Case 3      '－－－－－Check－－－－－
+                Case CHECK_TAG_NO      '－－－－－Check－－－－－
                     m_tagItems.CheckUpdate = Now
-                Case 4      '－－－－－Action－－－－－
+                Case ACT_TAG_NO      '－－－－－Action－－－－－
                     m_tagItems.ActUpdate = Now
-                Case 5      '－－－－－start Date－－－－－
+                Case START_TAG_NO      '－－－－－start Date－－－－－
                     m_tagItems.StartUpdate = Now
-                Case 6      '－－－－－goal date－－－－－
+                Case GOAL_TAG_NO      '－－－－－goal date－－－－－
                     m_tagItems.GoalUpdate = Now
                     ShowFinalDays()
                     ' A new goal date clears the alert flag so an alert can be raised again for
                     ' the new date.
                     m_tagItems.AlertMailFlag = False
-                Case 7      '－－－－－Priority－－－－－
+                Case PRIORITY_TAG_NO      '－－－－－Priority－－－－－
                     m_tagItems.PriorityUpdate = Now
             End Select
             FormMain.UpdateItems(Me)
