@@ -46,7 +46,7 @@ Public Class CTagReader
             Dim xmlCommon As XmlNodeList
             Dim xmlPosts As XmlNodeList
             Dim DataCount As Integer
-            Dim xmlWtr As CCrypter
+            Dim xmlCrp As CCrypter
             Dim PostIndex As Integer
             Dim Tag As CTagItems
             Dim TagIndex As Integer
@@ -66,20 +66,20 @@ Public Class CTagReader
             End If
 
             'パスワード設定
-            xmlWtr = New CCrypter
+            xmlCrp = New CCrypter
             ' The same key decrypts the shared settings and every note, so the writer must set the
             ' same password.
-            xmlWtr.SetEncryptKey(FormMain.SetPasswd)
+            xmlCrp.SetEncryptKey(FormMain.SetPasswd)
 
             '共通情報読込
-            FormMain.ReadCommonInfo(xmlCommon.Item(0), xmlWtr)
+            FormMain.ReadCommonInfo(xmlCommon.Item(0), xmlCrp)
 
             '付箋データ情報登録
             FormSplash.ShowSplashWindow()
             FormMain.TagId = 0
             For PostIndex = 0 To DataCount - 1
                 Tag = New CTagItems
-                Tag.ReadTagInfo(xmlPosts.Item(PostIndex), xmlWtr)
+                Tag.ReadTagInfo(xmlPosts.Item(PostIndex), xmlCrp)
                 m_alItems.Add(Tag)
             Next
 

@@ -18,18 +18,18 @@ Public Class FormAlert
                 ByVal e As System.Windows.Forms.DataGridViewColumnEventArgs) _
                 Handles dgControl.ColumnWidthChanged
         For i As Integer = 0 To sender.RowCount - 1
-            Dim t As FormTag = sender(FormMain.TAG_COL_NO, i).Value
+            Dim frmTag As FormTag = sender(FormMain.TAG_COL_NO, i).Value
             ' Column 14 shows only a shortened path, and the full path stays in the FormTag. A
             ' width of 100 with divider 0 leaves 90 pixels.
-            sender(FormMain.FILEPATH_COL_NO, i).Value = FormMain.MinimizeFilePath(t.TagItems.FilePathText, sender, sender.Columns(FormMain.FILEPATH_COL_NO).Width - sender.Columns(FormMain.FILEPATH_COL_NO).DividerWidth - 10)
+            sender(FormMain.FILEPATH_COL_NO, i).Value = FormMain.MinimizeFilePath(frmTag.TagItems.FilePathText, sender, sender.Columns(FormMain.FILEPATH_COL_NO).Width - sender.Columns(FormMain.FILEPATH_COL_NO).DividerWidth - 10)
         Next
     End Sub
     Private Sub dgControl_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) _
                 Handles dgControl.CellDoubleClick
         If e.RowIndex < 0 Or e.ColumnIndex <> FormMain.FILEPATH_COL_NO Then Exit Sub
-        Dim t As FormTag = sender(FormMain.TAG_COL_NO, e.RowIndex).Value
+        Dim frmTag As FormTag = sender(FormMain.TAG_COL_NO, e.RowIndex).Value
         ' Opens the full path, since the cell text may be shortened.
-        FormMain.ExecuteProcess(t.TagItems.FilePathText)
+        FormMain.ExecuteProcess(frmTag.TagItems.FilePathText)
     End Sub
 
 End Class

@@ -28,11 +28,11 @@ Partial Public Class FormConfig
         Call FormMain.StopAlertMail()
 
         ' グリッド内の予定マネージャーを更新する
-        For iLc As Integer = 0 To FormMain.dgControl.Rows.Count - 1
+        For i As Integer = 0 To FormMain.dgControl.Rows.Count - 1
             ' Column 17 holds an object whose members are called late bound; an empty cell there
             ' would throw.
-            FormMain.dgControl(FormMain.TAG_COL_NO, iLc).Value.SetConfigProperty()
-            FormMain.dgControl(FormMain.TAG_COL_NO, iLc).Value.ShowFinalDays()
+            FormMain.dgControl(FormMain.TAG_COL_NO, i).Value.SetConfigProperty()
+            FormMain.dgControl(FormMain.TAG_COL_NO, i).Value.ShowFinalDays()
         Next
 
         ' スタートアップの設定

@@ -90,7 +90,6 @@ Partial Public Class FormConfig
     Private Sub btnSendTest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSendTest.Click
         ' テストメール送信
 
-        Dim mes As String
         Dim mailsubject As String
         Dim mailbody As String
 
@@ -98,31 +97,30 @@ Partial Public Class FormConfig
         tbMailAddressTo.Text = tbMailAddressTo.Text.Trim
         tbMailAddressFrom.Text = tbMailAddressFrom.Text.Trim
 
-        mes = ""
+        mailsubject = ""
         ' With title formatting on, the subject carries the same notice prefix that real mails
         ' use.
         If cbTitleFormatCheck.Checked = True Then
-            mes = FormMain.TitleFormatNotice
+            mailsubject = FormMain.TitleFormatNotice
         End If
-        mes = mes & "＜テストメール＞"
-        mailsubject = mes
+        mailsubject = mailsubject & "＜テストメール＞"
         mailbody = "本メールは、ＰＤＣＡデスクトップ付箋プログラムから送信されました。" & vbCrLf & _
                    "このメールが受信できていれば、メール送信テストは成功です。" & vbCrLf & _
                    "以後のメール送信が可能です。"
-        Dim hoge As System.Windows.Forms.Cursor
-        Dim cmd As CMailSendThread
-        hoge = Cursor.Current
-        cmd = New CMailSendThread
-        cmd.hostname = tbSmtpServer.Text.Trim
+        Dim preCursor As System.Windows.Forms.Cursor
+        Dim mailSendThread As CMailSendThread
+        preCursor = Cursor.Current
+        mailSendThread = New CMailSendThread
+        mailSendThread.hostname = tbSmtpServer.Text.Trim
         ' An empty port gives 0, which the mail library takes as the default SMTP port.
-        Integer.TryParse(cbSmtpPort.Text, cmd.tcpport)
-        cmd.useSSL = cbSmtpUseSSL.Checked
+        Integer.TryParse(cbSmtpPort.Text, mailSendThread.tcpport)
+        mailSendThread.useSSL = cbSmtpUseSSL.Checked
         ' The account and password are passed as typed, without the trimming applied to the host.
-        cmd.username = tbMailAccount.Text
-        cmd.password = tbMailPasswd.Text
+        mailSendThread.username = tbMailAccount.Text
+        mailSendThread.password = tbMailPasswd.Text
         Try
             Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
-            If cmd.MailSend(mailsubject, mailbody, tbMailAddressFrom.Text, tbMailAddressTo.Text) Then
+            If mailSendThread.MailSend(mailsubject, mailbody, tbMailAddressFrom.Text, tbMailAddressTo.Text) Then
                 MessageBox.Show("テストメールを " & tbMailAddressTo.Text & " へ送信しました。" & vbCrLf & _
                                 "テストメールの受信ができていれば、以後メールの送信が可能です。" & vbCrLf & _
                                 "テストメールの受信ができない場合は、送信先メールアドレスを見直してください。", _
@@ -131,11 +129,11 @@ Partial Public Class FormConfig
                                 MessageBoxIcon.Information)
             Else
                 MessageBox.Show("メールの送信に失敗しました。" & vbCrLf & _
-                                cmd.ErrorMessage)
+                                mailSendThread.ErrorMessage)
             End If
         Finally
             ' Finally restores the saved cursor even if MailSend throws.
-            Cursor.Current = hoge
+            Cursor.Current = preCursor
         End Try
     End Sub
     Private Sub cbAlertMailCheck_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbAlertMailCheck.CheckedChanged
@@ -695,28 +693,28 @@ Partial Public Class FormConfig
         btnApply.Enabled = True
     End Sub
     Private Sub btnReceiveTest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReceiveTest.Click
-        Dim hoge As System.Windows.Forms.Cursor
-        hoge = Cursor.Current
+        Dim preCursor As System.Windows.Forms.Cursor
+        preCursor = Cursor.Current
         Try
-            Dim cmd As CMailReceiveThread
-            cmd = New CMailReceiveThread
-            cmd.hostname = Me.tbPop3Server.Text
+            Dim mailReceiveThread As CMailReceiveThread
+            mailReceiveThread = New CMailReceiveThread
+            mailReceiveThread.hostname = Me.tbPop3Server.Text
             ' An empty port gives 0, which the mail library takes as the default POP3 port.
-            Integer.TryParse(Me.cbPop3Port.Text, cmd.tcpport)
-            cmd.username = Me.tbPop3Account.Text
-            cmd.password = Me.tbPop3Passwd.Text
-            cmd.useAPOP = Me.cbPop3UseAPOP.Checked
-            cmd.useSSL = Me.cbPop3UseSSL.Checked
+            Integer.TryParse(Me.cbPop3Port.Text, mailReceiveThread.tcpport)
+            mailReceiveThread.username = Me.tbPop3Account.Text
+            mailReceiveThread.password = Me.tbPop3Passwd.Text
+            mailReceiveThread.useAPOP = Me.cbPop3UseAPOP.Checked
+            mailReceiveThread.useSSL = Me.cbPop3UseSSL.Checked
             Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
-            If cmd.ConnectionTest Then
+            If mailReceiveThread.ConnectionTest Then
                 MessageBox.Show("サーバへの接続に成功しました。")
                 ' Exit Sub inside Try still runs Finally, so the cursor is restored on success as
                 ' well.
                 Exit Sub
             End If
-            MessageBox.Show("サーバへの接続に失敗しました。" & vbCrLf & cmd.ErrorMessage)
+            MessageBox.Show("サーバへの接続に失敗しました。" & vbCrLf & mailReceiveThread.ErrorMessage)
         Finally
-            Cursor.Current = hoge
+            Cursor.Current = preCursor
         End Try
     End Sub
 

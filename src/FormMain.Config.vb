@@ -172,13 +172,13 @@ Partial Public Class FormMain
     '新規フォームの表示
     '
     Public Function SetNewItem()
-        Dim del As FormTag = CreateNewItem()
+        Dim frmTag As FormTag = CreateNewItem()
         ' Nothing covers both the 200-note limit and a creation error.
-        If del Is Nothing Then
+        If frmTag Is Nothing Then
             Return False
         End If
-        del.Show()
-        del.TitleItemFocus()
+        frmTag.Show()
+        frmTag.TitleItemFocus()
         Return True
     End Function
 

@@ -15,7 +15,7 @@ Partial Public Class FormMain
             '// ステータスによる処理要否を切り替え
             If m_stopFlag Then Exit Sub
 
-            Dim ptrCusor As Cursor = Cursor.Current
+            Dim preCursor As Cursor = Cursor.Current
 
             Try
                 '// 処理ステータスを更新
@@ -30,7 +30,7 @@ Partial Public Class FormMain
                                 " ERROR CODE = 013" & CHAR_CR_LF & exp.Message, Application.ProductName, _
                                 MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
-                Cursor.Current = ptrCusor
+                Cursor.Current = preCursor
 
                 '// 処理ステータスを更新
                 m_stopFlag = False
@@ -50,7 +50,7 @@ Partial Public Class FormMain
             ' stamped m_startTime opens the control screen. Raising the notes still runs after it.
             If (timeGetTime - m_startTime) < 500 Then ShowControlScreen()
 
-            Dim ptrCusor As Cursor = Cursor.Current
+            Dim preCursor As Cursor = Cursor.Current
 
             Activate()
 
@@ -67,7 +67,7 @@ Partial Public Class FormMain
                                 " ERROR CODE = 013" & CHAR_CR_LF & exp.Message, Application.ProductName, _
                                 MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
-                Cursor.Current = ptrCusor
+                Cursor.Current = preCursor
 
                 '// 処理ステータスを更新
                 m_stopFlag = False
@@ -592,12 +592,12 @@ Partial Public Class FormMain
         '//更新フラグ
         m_pwkModifyFlag = True
 
-        Dim ptrCusor As Cursor = Cursor.Current
+        Dim preCursor As Cursor = Cursor.Current
 
         Cursor.Current = Cursors.WaitCursor
         ' 付箋紙をZオーダ順に前面表示
         DisplayToFront()
-        Cursor.Current = ptrCusor
+        Cursor.Current = preCursor
 
     End Sub
 

@@ -58,7 +58,6 @@ Partial Public Class FormMain
                         Application.Exit()
                         Exit Sub
                     Else
-                        Dim temp1 As String = ""
                         FormPasswd.ShowInTaskbar = False
                     End If
                 Else
@@ -286,8 +285,8 @@ Partial Public Class FormMain
     Public Sub CheckAlert()
         Dim alertTags As ArrayList
         Dim body As String
-        Dim alerting As Cursor
-        alerting = Cursor.Current
+        Dim saveCursor As Cursor
+        saveCursor = Cursor.Current
         body = ""
 
         alertTags = GetAlertTags()
@@ -360,7 +359,7 @@ Partial Public Class FormMain
         ' The save runs on every call that found alert tags, whether or not any mail or window was
         ' shown.
         SaveXmlFile(ESaveMode.RetryCancel)
-        Cursor.Current = alerting
+        Cursor.Current = saveCursor
     End Sub
 
 
@@ -378,18 +377,18 @@ Partial Public Class FormMain
         If dgControl.Rows.Count = 0 Then Exit Sub
 
         ' --- 選択行検査
-        Dim intX As Integer = dgControl.CurrentCell.RowIndex
-        If intX < 0 Or intX >= dgControl.Rows.Count Then
+        Dim rowid As Integer = dgControl.CurrentCell.RowIndex
+        If rowid < 0 Or rowid >= dgControl.Rows.Count Then
 
             Exit Sub
         End If
 
         '論理削除状態の場合は処理をしない
-        If dgControl(REMOVE_COL_NO, intX).EditedFormattedValue = True Then Exit Sub
+        If dgControl(REMOVE_COL_NO, rowid).EditedFormattedValue = True Then Exit Sub
 
         ' タグアクティブ化
-        dgControl(TAG_COL_NO, intX).Value.Visible = True
-        dgControl(TAG_COL_NO, intX).Value.BringToFront()
+        dgControl(TAG_COL_NO, rowid).Value.Visible = True
+        dgControl(TAG_COL_NO, rowid).Value.BringToFront()
 
 
     End Sub
@@ -429,24 +428,24 @@ Partial Public Class FormMain
 
         ' --- 選択行検査
         If dgControl.CurrentCell Is Nothing Then Exit Sub
-        Dim intX As Integer = dgControl.CurrentCell.RowIndex
+        Dim rowid As Integer = dgControl.CurrentCell.RowIndex
 
     End Sub
     Private Sub msmiPrioritySort_Click(ByVal sender As Object, ByVal e As EventArgs) Handles msmiPrioritySort.Click
         Dim tagRows As ArrayList = New ArrayList
         Dim rowNo As Integer
-        Dim alerting As Cursor
-        alerting = Cursor.Current
+        Dim saveCursor As Cursor
+        saveCursor = Cursor.Current
         m_pwkModifyFlag = True
         Cursor.Current = Cursors.WaitCursor
         For i As Integer = 0 To dgControl.Rows.Count - 1
             ' The key is priority (D2), then BASE_FINAL_DAYS minus GetFinalDays (D6), then the row
             ' index (D4). Ordinal string order matches numeric order only while each field fits
             ' its width: offset 0..999999 and fewer than 10000 rows.
-            Dim tag As String = String.Concat(New String() {CInt(dgControl(TAG_COL_NO, i).Value.TagItems.PriorityValue).ToString("D2"), _
+            Dim sortKey As String = String.Concat(New String() {CInt(dgControl(TAG_COL_NO, i).Value.TagItems.PriorityValue).ToString("D2"), _
             "_", CInt(BASE_FINAL_DAYS - dgControl(TAG_COL_NO, i).Value.GetFinalDays()).ToString("D6"), "_", _
             i.ToString("D4")})
-            tagRows.Add(tag)
+            tagRows.Add(sortKey)
         Next
         tagRows.Sort()
         For i As Integer = 0 To tagRows.Count - 1
@@ -459,23 +458,23 @@ Partial Public Class FormMain
         Next
         ' The main form goes above all the tags once they have been reordered.
         Me.BringToFront()
-        Cursor.Current = alerting
+        Cursor.Current = saveCursor
     End Sub
 
     Private Sub msmiFinalDaysSort_Click(ByVal sender As Object, ByVal e As EventArgs) Handles msmiFinalDaysSort.Click
         Dim tagRows As ArrayList = New ArrayList
         Dim rowNo As Integer
-        Dim alerting As Cursor
-        alerting = Cursor.Current
+        Dim saveCursor As Cursor
+        saveCursor = Cursor.Current
         m_pwkModifyFlag = True
         Cursor.Current = Cursors.WaitCursor
         For i As Integer = 0 To dgControl.Rows.Count - 1
             ' This uses the same fields as the priority sort with the first two swapped. The
             ' prefix is still 10 characters, so Substring(10) below still finds the row index.
-            Dim tag As String = String.Concat(New String() {CInt(BASE_FINAL_DAYS - dgControl(TAG_COL_NO, i).Value.GetFinalDays()).ToString("D6"), _
+            Dim sortKey As String = String.Concat(New String() {CInt(BASE_FINAL_DAYS - dgControl(TAG_COL_NO, i).Value.GetFinalDays()).ToString("D6"), _
             "_", CInt(dgControl(TAG_COL_NO, i).Value.TagItems.PriorityValue).ToString("D2"), "_", _
             i.ToString("D4")})
-            tagRows.Add(tag)
+            tagRows.Add(sortKey)
         Next
         tagRows.Sort()
         For i As Integer = 0 To tagRows.Count - 1
@@ -483,7 +482,7 @@ Partial Public Class FormMain
             dgControl(TAG_COL_NO, rowNo).Value.BringToFront()
         Next
         Me.BringToFront()
-        Cursor.Current = alerting
+        Cursor.Current = saveCursor
     End Sub
 
     Private Sub msmiVersion_Click(ByVal sender As Object, ByVal e As EventArgs) Handles msmiVersion.Click

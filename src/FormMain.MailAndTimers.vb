@@ -25,7 +25,7 @@ Partial Public Class FormMain
         msmiAllRemove.Click
         '非表示の付箋紙をすべて削除
         Me.dgControl.Focus()
-        Dim orders As Integer = Me.dgControl.Rows.Count
+        Dim rowCount As Integer = Me.dgControl.Rows.Count
         Dim cur As System.Windows.Forms.Cursor = Cursor.Current
         Dim i As Integer
         If Me.m_hideTagCount = 0 Then
@@ -41,7 +41,7 @@ Partial Public Class FormMain
         Cursor.Current = Cursors.WaitCursor
         ' Walks backwards because RemoveAt shifts the rows below; a forward loop would skip the
         ' row after each one removed.
-        For i = orders - 1 To 0 Step -1
+        For i = rowCount - 1 To 0 Step -1
             ' Column 17 holds the FormTag of each row. The loop treats RemoveFlag as the mark of a
             ' hidden note, which is why the hidden count is zeroed afterwards.
             If Me.dgControl(TAG_COL_NO, i).Value.TagItems.RemoveFlag = True Then
@@ -64,14 +64,14 @@ Partial Public Class FormMain
     Private Sub dgControl_ColumnWidthChanged( _
         ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewColumnEventArgs) Handles dgControl.ColumnWidthChanged
         'ファイルパスのテキストを縮小表示
-        Dim qi As FormTag, i As Integer
+        Dim frmTag As FormTag, i As Integer
         ' Any column width change marks the layout as modified, not just the file path column.
         Me.m_pwkModifyFlag = True
         If e.Column Is sender.Columns(FILEPATH_COL_NO) Then
             For i = 0 To Me.TagCount - 1
-                qi = sender(TAG_COL_NO, i).Value
+                frmTag = sender(TAG_COL_NO, i).Value
                 sender(FILEPATH_COL_NO, i).Value = _
-                        MinimizeFilePath(qi.TagItems.FilePathText, _
+                        MinimizeFilePath(frmTag.TagItems.FilePathText, _
                         sender, sender.Columns(FILEPATH_COL_NO).Width - _
                         sender.Columns(FILEPATH_COL_NO).DividerWidth - 10)
             Next
@@ -81,11 +81,11 @@ Partial Public Class FormMain
     Private Sub dgControl_CellDoubleClick( _
         ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgControl.CellDoubleClick
         'セルのダブルクリックでファイルを開く
-        Dim qi As FormTag
+        Dim frmTag As FormTag
         ' A negative RowIndex is the header row.
         If e.RowIndex < 0 Or e.ColumnIndex <> FILEPATH_COL_NO Then Exit Sub
-        qi = sender(TAG_COL_NO, e.RowIndex).Value
-        Me.ExecuteProcess(qi.TagItems.FilePathText)
+        frmTag = sender(TAG_COL_NO, e.RowIndex).Value
+        Me.ExecuteProcess(frmTag.TagItems.FilePathText)
     End Sub
 
     Public Sub ExecuteProcess(ByVal FileName As String)
@@ -324,7 +324,7 @@ Partial Public Class FormMain
 
     Private Sub ReceiveComplete()
         Dim tagWork As New CTagItems
-        Dim ne As FormTag
+        Dim frmTag As FormTag
         Dim wkReceiveDateTime As System.DateTime
         Dim MailList As ArrayList
         ' The DoEvents loops below pump messages, including timer ticks; stopping the timer keeps
@@ -414,14 +414,14 @@ Partial Public Class FormMain
                     Continue For
                 End Try
 
-                ne = CreateNewItem()
+                frmTag = CreateNewItem()
                 ' When no new note can be created, the rest of the mails are dropped, but the
                 ' latest date already reached is still saved below.
-                If ne Is Nothing Then Exit For
+                If frmTag Is Nothing Then Exit For
                 ' When ImportMailText returns False, the note is filled from the subject and body
                 ' instead, with the subject prefix cut off when the subject check is on.
-                If Not ne.ImportMailText(bodyText) Then
-                    tagWork = ne.TagItems
+                If Not frmTag.ImportMailText(bodyText) Then
+                    tagWork = frmTag.TagItems
                     If Me.m_pop3SubjectCheck = True AndAlso .Header.Subject.StartsWith(Me.m_pop3SubjectText) Then
                         tagWork.ThemaText = .Header.Subject.Substring(Me.m_pop3SubjectText.Length).Trim
                     Else
@@ -429,11 +429,11 @@ Partial Public Class FormMain
                     End If
 
                     tagWork.PlanText = bodyText
-                    ne.SetDefaultProperty(tagWork)
-                    ne.ImportTextSep(bodyText)
+                    frmTag.SetDefaultProperty(tagWork)
+                    frmTag.ImportTextSep(bodyText)
                 End If
-                ne.Show()
-                Me.UpdateItems(ne)
+                frmTag.Show()
+                Me.UpdateItems(frmTag)
 
                 '最終受信日時の更新
                 Try
@@ -483,12 +483,12 @@ Partial Public Class FormMain
 
     Private Sub SendComplete()
         'メール送信完了
-        Dim ne As FormTag
-        For Each ne In mailSendingTags
+        Dim frmTag As FormTag
+        For Each frmTag In mailSendingTags
             ' Every note in the sending list is marked as sent, and the list is emptied for the
             ' next send.
-            ne.TagItems.AlertMailFlag = True
-            Me.UpdateItems(ne)
+            frmTag.TagItems.AlertMailFlag = True
+            Me.UpdateItems(frmTag)
         Next
         Me.m_pwkModifyFlag = True
         mailSendingTags.Clear()
@@ -596,18 +596,18 @@ Partial Public Class FormMain
     Private Function CompareNewVersion(ByVal webver As String, ByVal nowver As String) As Boolean
         '最新バージョンかどうかの判別をおこなう
         '第１、第２、第３……と順にNumeric値が大きければTrueを返す
-        Dim werray() As String = nowver.Split(New Char() {"."c})
-        Dim verray() As String = webver.Split(New Char() {"."c})
+        Dim nowParts() As String = nowver.Split(New Char() {"."c})
+        Dim webParts() As String = webver.Split(New Char() {"."c})
         Dim ver As Integer
-        Dim i As Integer = verray.Length
+        Dim i As Integer = webParts.Length
         ' A web version with fewer parts than the current one is treated as unreadable.
-        If i < werray.Length Then
+        If i < nowParts.Length Then
             Throw New System.Exception("最新バージョンの情報を正しく取得できませんでした。")
         End If
-        i = Math.Min(i, werray.Length)
+        i = Math.Min(i, nowParts.Length)
         For k As Integer = 0 To i - 1
             Try
-                ver = Int32.Parse(verray(k)) - Int32.Parse(werray(k))
+                ver = Int32.Parse(webParts(k)) - Int32.Parse(nowParts(k))
             Catch ex As Exception
                 ' Any part that is not a number gives the same error for the caller to show. Parts
                 ' past the current version's are not compared.
@@ -624,8 +624,8 @@ Partial Public Class FormMain
     Private Function TagEditing() As Boolean
         '付箋が編集中かどうかを判定
         If TypeOf (Form.ActiveForm) Is FormTag Then
-            Dim ne As FormTag = CType(Form.ActiveForm, FormTag)
-            Return ne.IsEditing
+            Dim frmTag As FormTag = CType(Form.ActiveForm, FormTag)
+            Return frmTag.IsEditing
         End If
     End Function
 #End Region

@@ -3,7 +3,6 @@ Imports System.Xml
 Imports System.Text
 
 #Disable Warning BC42105 ' 関数はすべてのパスで値を返しません。
-#Disable Warning BC42105 ' 関数はすべてのパスで値を返しません。
 
 Partial Public Class FormMain
     Inherits System.Windows.Forms.Form
@@ -438,10 +437,10 @@ Partial Public Class FormMain
         ' characters therefore give the same hash.
         Dim byteDatas As Byte() = System.Text.Encoding.ASCII.GetBytes(targetString)
 
-        Dim hashString As Security.Cryptography.MD5CryptoServiceProvider =
+        Dim md5Provider As Security.Cryptography.MD5CryptoServiceProvider =
           New Security.Cryptography.MD5CryptoServiceProvider()
 
-        hashData = hashString.ComputeHash(byteDatas)
+        hashData = md5Provider.ComputeHash(byteDatas)
 
         Dim hashResult As System.Text.StringBuilder = New System.Text.StringBuilder
         For Each s As Byte In hashData

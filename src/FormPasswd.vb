@@ -272,8 +272,6 @@ Public Class FormPasswd
     ''' <param name="mode">処理タイプ</param>
     ''' <remarks></remarks>
     Private Function MakePasswdFile(ByVal data As String, ByVal mode As EPasswdType) As Boolean
-        ' 返り値
-        Dim retData As Boolean
         ' 保存時にエラー発生した時に戻すため
         Dim backupPasswd As String = FormMain.SetPasswd
         Dim backupPasswdModifyFlag As Boolean = FormMain.PasswdModifyFlag
@@ -303,7 +301,6 @@ Public Class FormPasswd
             Return True
 
         Catch ex As Exception
-            retData = False
             FormMain.SetPasswd = backupPasswd
             FormMain.PasswdModifyFlag = backupPasswdModifyFlag
             Throw ex
@@ -319,11 +316,11 @@ Public Class FormPasswd
     Private Function CheckPasswdFile(ByVal data As String) As Boolean
         ' パスワードは暗号化して判定する
         Dim Passwd As String = ""
-        Dim bepasswd As Boolean = False
+        Dim confirm As Boolean = False
 
         Try
             ' パスワードの読み込み
-            FormMain.ReadPasswdFile(Passwd, bepasswd)
+            FormMain.ReadPasswdFile(Passwd, confirm)
             FormMain.SetPasswd = Passwd
 
             ' パスワード比較
@@ -347,7 +344,7 @@ Public Class FormPasswd
     ''' <param name="sender">sender</param>
     ''' <param name="e">e</param>
     ''' <remarks></remarks>
-    Private Sub tbPasswd2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbSetInput.TextChanged
+    Private Sub tbSetInput_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbSetInput.TextChanged
         Call SetButtonEnable()
     End Sub
 
@@ -357,7 +354,7 @@ Public Class FormPasswd
     ''' <param name="sender">sender</param>
     ''' <param name="e">e</param>
     ''' <remarks></remarks>
-    Private Sub tbPasswd3_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbRetype.TextChanged
+    Private Sub tbRetype_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbRetype.TextChanged
         Call SetButtonEnable()
     End Sub
 

@@ -111,9 +111,7 @@ Partial Public Class FormTag
     ''' No return type is declared, so the Double comes back as Object.
     ''' </summary>
     Private Function GetDistanceTwoPoint(ByVal pt1 As Point, ByVal pt2 As Point)
-        Dim sqrt As Double
-        sqrt = Math.Sqrt((pt1.X - pt2.X) * (pt1.X - pt2.X) + (pt1.Y - pt2.Y) * (pt1.Y - pt2.Y))
-        Return sqrt
+        Return Math.Sqrt((pt1.X - pt2.X) * (pt1.X - pt2.X) + (pt1.Y - pt2.Y) * (pt1.Y - pt2.Y))
     End Function
 
     Private Sub FormItem_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lblPlan.MouseUp, lblDo.MouseUp, lblAct.MouseUp, lblCheck.MouseUp, tpTag.MouseUp, lblPHead.MouseUp, lblDHead.MouseUp, lblAHead.MouseUp, lblCHead.MouseUp, pnPriority.MouseUp, lblPriority.MouseUp, lblPriHead.MouseUp, pnThema.MouseUp, lblThema.MouseUp, lblTHead.MouseUp, pnStartDate.MouseUp, lblStartDate.MouseUp, lblStartHead.MouseUp, pnGoal.MouseUp, lblGoal.MouseUp, lblGHead.MouseUp, pnlFooter.MouseUp, lblFinalDays.MouseUp, pnlPlan.MouseUp, pnlDo.MouseUp, pnlCheck.MouseUp, pnlAct.MouseUp, pnlHeader.MouseUp
@@ -292,26 +290,26 @@ Partial Public Class FormTag
         ' Index 0 maps to priority 5, index 4 to 1, so a higher value sits higher in the list.
         m_tagItems.PriorityValue = PRIORITY_MAX_VALUE - cbPriority.SelectedIndex
 
-        Dim nowDate As TimeSpan
+        Dim span As TimeSpan
         ' Editing the goal date never lets it fall before the start date. For example, start on
         ' the 10th and goal on the 8th gives -2 days, so the goal is reset to the 10th.
         If m_tagNo = GOAL_TAG_NO Then
-            nowDate = GetTodayDate(dtGoalDate.Value).Subtract(GetTodayDate(m_tagItems.StartDate))
-            If nowDate.Days < 0 Then
+            span = GetTodayDate(dtGoalDate.Value).Subtract(GetTodayDate(m_tagItems.StartDate))
+            If span.Days < 0 Then
                 dtGoalDate.Value = m_tagItems.StartDate
                 lblGoal.Text = FormMain.GetDateStr(m_tagItems.StartDate)
                 m_tagItems.GoalDate = m_tagItems.StartDate
             End If
         ElseIf m_tagNo = START_TAG_NO Then
-            nowDate = GetTodayDate(m_tagItems.GoalDate).Subtract(GetTodayDate(dtStartDate.Value))
-            If nowDate.Days < 0 Then
+            span = GetTodayDate(m_tagItems.GoalDate).Subtract(GetTodayDate(dtStartDate.Value))
+            If span.Days < 0 Then
                 dtStartDate.Value = m_tagItems.GoalDate
                 lblStartDate.Text = FormMain.GetDateStr(m_tagItems.GoalDate)
                 m_tagItems.StartDate = m_tagItems.GoalDate
             End If
         End If
     End Sub
-    Private Sub tbItem_Deactive(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Deactivate
+    Private Sub FormTag_Deactivate(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Deactivate
         LostFocusProcess()
     End Sub
     Private Function LostFocusProcess() As Boolean
