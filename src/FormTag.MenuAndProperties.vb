@@ -372,7 +372,7 @@ Partial Public Class FormTag
                 pnGoal.MouseDoubleClick, _
                 lblGHead.MouseDoubleClick
         dtGoalDate.Visible = True
-        dtGoalDate.Value = GetTodayDate(m_tagItems.GoalDate)
+        dtGoalDate.Value = GetDateWithoutTime(m_tagItems.GoalDate)
         dtGoalDate.Parent = pnGoal
         dtGoalDate.Size = lblGoal.Size
         dtGoalDate.Location = lblGoal.Location
@@ -397,7 +397,7 @@ Partial Public Class FormTag
                 pnStartDate.MouseDoubleClick, _
                 lblStartHead.MouseDoubleClick
         dtStartDate.Visible = True
-        dtStartDate.Value = GetTodayDate(m_tagItems.StartDate)
+        dtStartDate.Value = GetDateWithoutTime(m_tagItems.StartDate)
         dtStartDate.Parent = pnStartDate
         dtStartDate.Size = lblStartDate.Size
         dtStartDate.Location = lblStartDate.Location
@@ -773,12 +773,11 @@ Partial Public Class FormTag
     ''' <param name="dt">カレンダー上の日付</param>
     ''' <returns>時間を消去した日付</returns>
     ''' <remarks></remarks>
-    Public Function GetTodayDate(ByVal dt As DateTime) As Object
-        ' Despite the name, this returns the given date at 00:00, not today's date.
-        Dim todayDate As DateTime = New DateTime( _
+    Public Function GetDateWithoutTime(ByVal dt As DateTime) As Object
+        Dim dateOnly As DateTime = New DateTime( _
                 Year(dt), Month(dt), DateAndTime.Day(dt), _
                 0, 0, 0)
-        Return todayDate
+        Return dateOnly
     End Function
 
     ''' <summary>
@@ -826,7 +825,7 @@ Partial Public Class FormTag
     ''' 指定日から目標日までの期間（目標日当日は0日、過ぎていれば負）
     ''' </summary>
     Public Function GetDateSpan(ByVal dt As Date) As TimeSpan
-        Return GetTodayDate(m_tagItems.GoalDate).Subtract(GetTodayDate(dt))
+        Return GetDateWithoutTime(m_tagItems.GoalDate).Subtract(GetDateWithoutTime(dt))
     End Function
 
     ''' <summary>
@@ -931,8 +930,8 @@ Partial Public Class FormTag
             Case Keys.Escape
                 tbItem.Text = m_keepText
                 cbPriority.SelectedIndex = 5 - m_tagItems.PriorityValue
-                dtStartDate.Value = GetTodayDate(m_tagItems.StartDate)
-                dtGoalDate.Value = GetTodayDate(m_tagItems.GoalDate)
+                dtStartDate.Value = GetDateWithoutTime(m_tagItems.StartDate)
+                dtGoalDate.Value = GetDateWithoutTime(m_tagItems.GoalDate)
             Case Keys.Enter
                 If sender Is tbItem AndAlso tbItem.Multiline Then Exit Sub
             Case Else

@@ -294,14 +294,14 @@ Partial Public Class FormTag
         ' Editing the goal date never lets it fall before the start date. For example, start on
         ' the 10th and goal on the 8th gives -2 days, so the goal is reset to the 10th.
         If m_tagNo = GOAL_TAG_NO Then
-            span = GetTodayDate(dtGoalDate.Value).Subtract(GetTodayDate(m_tagItems.StartDate))
+            span = GetDateWithoutTime(dtGoalDate.Value).Subtract(GetDateWithoutTime(m_tagItems.StartDate))
             If span.Days < 0 Then
                 dtGoalDate.Value = m_tagItems.StartDate
                 lblGoal.Text = FormMain.GetDateStr(m_tagItems.StartDate)
                 m_tagItems.GoalDate = m_tagItems.StartDate
             End If
         ElseIf m_tagNo = START_TAG_NO Then
-            span = GetTodayDate(m_tagItems.GoalDate).Subtract(GetTodayDate(dtStartDate.Value))
+            span = GetDateWithoutTime(m_tagItems.GoalDate).Subtract(GetDateWithoutTime(dtStartDate.Value))
             If span.Days < 0 Then
                 dtStartDate.Value = m_tagItems.GoalDate
                 lblStartDate.Text = FormMain.GetDateStr(m_tagItems.GoalDate)
@@ -346,11 +346,11 @@ Partial Public Class FormTag
                 ' While the calendar drop-down is open the form deactivates. Returning early keeps
                 ' m_editFlag set, so the edit stays open until the picker closes.
                 If m_dropDownFlag Then Return retFlag
-                tbItem.Text = FormMain.GetDateStr(CDate(GetTodayDate(dtStartDate.Value)))
+                tbItem.Text = FormMain.GetDateStr(CDate(GetDateWithoutTime(dtStartDate.Value)))
                 lblStartDate.Text = tbItem.Text
             Case GOAL_TAG_NO      '－－－－－goal date－－－－－
                 If m_dropDownFlag Then Return retFlag
-                tbItem.Text = FormMain.GetDateStr(CDate(GetTodayDate(dtGoalDate.Value)))
+                tbItem.Text = FormMain.GetDateStr(CDate(GetDateWithoutTime(dtGoalDate.Value)))
                 lblGoal.Text = tbItem.Text
             Case PRIORITY_TAG_NO      '－－－－－ priority－－－－－
                 ' This needs a selected item. A SelectedIndex of -1 would fail here.
